@@ -1,0 +1,50 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ページデザインPToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents テキスト参照TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ページ保存PToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 拡大表示ルーペLToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプテキスト処理編TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenFileDialog4 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 青空文庫インデックスIToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 設定保存SToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 設定読み込みLToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents URLを開くUToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnLupe As System.Windows.Forms.Button
+    Friend WithEvents btnDummy As System.Windows.Forms.Button
+    Friend WithEvents テキスト処理ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 常時表示ONOFF全画面モード時ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents フォント補正についてFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 外字注記処理についてGToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents 続きのファイルNToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents 自動ページ行送りAToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnContinueFile As System.Windows.Forms.Button
+    Friend WithEvents btnQuit As System.Windows.Forms.Button
+    Friend WithEvents btnMinimam As System.Windows.Forms.Button
+    Friend WithEvents btnDummyButton As System.Windows.Forms.Button
+    Friend WithEvents 見開き表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnWpage As System.Windows.Forms.Button
+End Class
