@@ -27,12 +27,12 @@ Partial Public Class Form1
         'プロセスの数を数える
         Dim ps As System.Diagnostics.Process
 
-        ' GetProcessesByName also returns this process, so every instance with the same name,
-        ' including this one, is asked to close its main window and is counted. A count of 1
-        ' therefore means only this instance is running.
+        ' GetProcessesByName also returns this process, so it is counted too, while only the other
+        ' instances are asked to close their main windows. A count of 1 therefore means only this
+        ' instance is running.
         For Each ps In System.Diagnostics.Process.GetProcessesByName(processNamee)
             'プロセスを終了させる
-            ps.CloseMainWindow()
+            If ps.Id <> System.Diagnostics.Process.GetCurrentProcess().Id Then ps.CloseMainWindow()
 
             loopCnt = loopCnt + 1
         Next

@@ -233,7 +233,7 @@ Partial Public Class Form1
                         newOpenFilePath = history(0).filePath
                         ' History paths carry a prefix. It is one character when that character is
                         ' in favouriteMarks, otherwise two characters.
-                        If InStr(favouriteMarks, Left(newOpenFilePath, 1)) <> 0 Then
+                        If InStr(favouriteMarks, Strings.Left(newOpenFilePath, 1)) <> 0 Then
                             newOpenFilePath = Mid(newOpenFilePath, 2)
                         Else
                             newOpenFilePath = Mid(newOpenFilePath, 3)

@@ -267,12 +267,12 @@ Public Class Form25
             Dim sr As System.IO.StreamReader
             ' Matching is on the type name returned by GetCode. Any other encoding is read as
             ' Shift_JIS.
-            Select Case encode.ToString
-                Case "System.Text.EUCJPEncoding"
+            Select Case encode.CodePage
+                Case 51932
                     encodeText = "euc-jp"
-                Case "System.Text.ISO2022Encoding"
+                Case 50220
                     encodeText = "iso-2022-jp"
-                Case "System.Text.UTF8Encoding"
+                Case 65001
                     encodeText = "utf-8"
                 Case Else 'それ以外はShift_JISとする（デフォルト）
                     encodeText = "Shift_Jis"
@@ -498,6 +498,7 @@ Public Class Form25
             End Try
             WebBrowser1.ScriptErrorsSuppressed = True
             thisUrl = ComboBox1.Text
+            btnOpen.Enabled = True : btnOpen.ForeColor = Color.Black : btnOpen.BackColor = Color.White ' Mono: Navigated が来ないのでここで読めるようにする
             setMessage_buttons()
             btnOpen.Focus()
         End If

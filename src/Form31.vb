@@ -319,7 +319,7 @@ moji_loop31:
         Me.Hide()
     End Sub
 
-    Private Sub Form31_Load(sender As Object, e As EventArgs)
+    Private Sub Form31_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'Form31座標設定
         Me.Top = 0
         Me.Left = 0

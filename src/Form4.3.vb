@@ -5,7 +5,7 @@ Partial Public Class Form4
     ''' Restores the dialog's saved size, position and mode, fills the search history and the
     ''' heading list, and draws the preview at startLine.
     ''' </summary>
-    Private Sub Form4_Load(sender As Object, e As EventArgs)
+    Private Sub Form4_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Size = New Size(searchFormWidth, searchFormHeight)
         ComboBox1.ImeMode = MyImeStatus

@@ -252,7 +252,7 @@ Partial Public Class Form4
     '************************************************************************
     '*  ウィンドウサイズの変更処理
     '************************************************************************
-    Private Sub Form4_ResizeEnd(sender As Object, e As System.EventArgs)
+    Private Sub Form4_ResizeEnd(sender As Object, e As System.EventArgs) Handles Me.ResizeEnd
         searchFormWidth = Width
         searchFormHeight = Height
         searchFormLeft = Left

@@ -375,9 +375,9 @@ Partial Public Class Form5
         mainFontName = cmbMainFontName.Text
         ' Both prefixes are exactly two characters. Only one of these two lines can match, because
         ' the first strips the marker.
-        If Left(mainFontName, 2) = "* " Then mainFontName = Mid(mainFontName, 3)
+        If Strings.Left(mainFontName, 2) = "* " Then mainFontName = Mid(mainFontName, 3)
 
-        If Left(mainFontName, 2) = "  " Then mainFontName = Mid(mainFontName, 3)
+        If Strings.Left(mainFontName, 2) = "  " Then mainFontName = Mid(mainFontName, 3)
         lblFontName.Text = mainFontName
         ' yesNoCancel is preset to vbYes. A change is reverted only if checkAutoFontAdjust sets it
         ' to vbCancel.

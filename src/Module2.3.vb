@@ -76,16 +76,16 @@ Partial Module Module2
         Dim loadEncode As String
 
         '読み込み前に変換コードの指定を行う
-        Dim encString As String = tmpEncoding1.ToString
+        Dim encString As String = tmpEncoding1.CodePage
 
         ' The type name of the returned Encoding is mapped to a name that GetEncoding accepts. Any
         ' other type falls back to Shift_Jis.
         Select Case encString
-            Case "System.Text.EUCJPEncoding"
+            Case 51932
                 loadEncode = "euc-jp"
-            Case "System.Text.ISO2022Encoding"
+            Case 50220
                 loadEncode = "iso-2022-jp"
-            Case "System.Text.UTF8Encoding"
+            Case 65001
                 loadEncode = "utf-8"
             Case Else
                 loadEncode = "Shift_Jis"
@@ -103,15 +103,15 @@ Partial Module Module2
         ' Err10.
         buffer3d = tfile.ReadLine.ToString
 
-        ' The header is "for DraroDor Ver" (15 characters) followed by the version, so the version
-        ' starts at character 16. For example, "for DraroDor Ver3.90j" gives "3.90j".
-        fileVersion2d = Mid(buffer3d, 16)
+        ' The header is "for DraroDor Ver" (16 characters) followed by the version, so the version
+        ' starts at character 17. For example, "for DraroDor Ver3.90j" gives "3.90j".
+        fileVersion2d = Mid(buffer3d, 17)
         fileVersion = fileVersion2d
 
         If mode = 0 Then
             ' At startup a wrong header resets to defaults. An import stops and keeps the current
             ' settings, since only fileVersion has changed so far.
-            If Not Left(buffer3d, 15) = "for DraroDor Ver" Then
+            If Not Left(buffer3d, 16) = "for DraroDor Ver" Then
                 tfile.Close()
                 MessageBox.Show("初期設定ファイルではありません。設定を初期化します　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 initialize(0)
@@ -120,7 +120,7 @@ Partial Module Module2
                 Exit Sub
             End If
         Else
-            If Not Left(buffer3d, 15) = "for DraroDor Ver" Then
+            If Not Left(buffer3d, 16) = "for DraroDor Ver" Then
                 tfile.Close()
                 MessageBox.Show("設定ファイルではありません　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub

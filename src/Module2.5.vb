@@ -1,5 +1,4 @@
 Imports DraroDor.Form1
-Imports DraroDor.PictureForm
 
 Partial Module Module2
     Public Sub firstSetting(ByVal mode As Integer)

@@ -37,12 +37,12 @@ Module Module6
             Dim strTextBuilder As New StringBuilder()
             ' This compares the runtime type name of the detected Encoding. Anything other than
             ' these three types is read as Shift_JIS.
-            Select Case code.ToString
-                Case "System.Text.EUCJPEncoding"
+            Select Case code.CodePage
+                Case 51932
                     line = "euc-jp"
-                Case "System.Text.ISO2022Encoding"
+                Case 50220
                     line = "iso-2022-jp"
-                Case "System.Text.UTF8Encoding"
+                Case 65001
                     line = "utf-8"
                 Case Else
                     line = "Shift_Jis"

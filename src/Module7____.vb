@@ -958,6 +958,13 @@ L0:
 
     End Sub
 
+    ' アイコンのデータからカーソルを作る (Handle のカーソルは Mono では使えない)
+    Private Function iconCursor(ByVal ic As Icon) As Cursor
+        Dim ms As New System.IO.MemoryStream
+        ic.Save(ms) : ms.Position = 0
+        Return New Cursor(ms)
+    End Function
+
     Public Sub changeMouseCursor()
 
         Dim gPos As Point = Cursor.Position
@@ -969,7 +976,7 @@ L0:
         ' The checks run in order of precedence: auto-hide, then lupeMode, then touch panel mode,
         ' then mouse mode. Each earlier branch exits before the later ones run.
         If cursorAutoHide = True And cursorHideFlag = True Then
-            Form1.Cursor = New Cursor(My.Resources.invisible.Handle)
+            Form1.Cursor = iconCursor(My.Resources.invisible)
             Exit Sub
         End If
 
@@ -977,23 +984,23 @@ L0:
             If touchPanelMode = True And mousePointerInvisible = True Then
                 Form1.Cursor = Nothing
             Else
-                Form1.Cursor = New Cursor(My.Resources.lupe.Handle)
+                Form1.Cursor = iconCursor(My.Resources.lupe)
             End If
             Exit Sub
         End If
 
         If touchPanelMode = True Then 'タッチパネルモード
             If mousePointerInvisible = True Then
-                Form1.Cursor = New Cursor(My.Resources.invisible.Handle)
+                Form1.Cursor = iconCursor(My.Resources.invisible)
                 Exit Sub
             End If
 
             ' The client area is split at half its width. With a width of 801 the split is at
             ' 400.5, so x 400 gets the left cursor and x 401 the right.
             If posX < formSize.Width / 2 Then
-                Form1.Cursor = New Cursor(My.Resources.left.Handle)
+                Form1.Cursor = iconCursor(My.Resources.left)
             Else
-                Form1.Cursor = New Cursor(My.Resources.right.Handle)
+                Form1.Cursor = iconCursor(My.Resources.right)
             End If
 
         Else
@@ -1008,17 +1015,17 @@ L0:
             ' right edge always uses PictureBox1, and the same leftMargin applies on both sides.
             If wPageMode = 0 Then
                 If posX < Form1.PictureBox1.Left + leftMargin Then
-                    Form1.Cursor = New Cursor(My.Resources.leftside.Handle)
+                    Form1.Cursor = iconCursor(My.Resources.leftside)
                 ElseIf posX >= Form1.PictureBox1.Right - leftMargin Then
-                    Form1.Cursor = New Cursor(My.Resources.rightside.Handle)
+                    Form1.Cursor = iconCursor(My.Resources.rightside)
                 Else
                     Form1.Cursor = Cursors.Default
                 End If
             Else
                 If posX < Form1.PictureBox7.Left + leftMargin Then
-                    Form1.Cursor = New Cursor(My.Resources.leftside.Handle)
+                    Form1.Cursor = iconCursor(My.Resources.leftside)
                 ElseIf posX >= Form1.PictureBox1.Right - leftMargin Then
-                    Form1.Cursor = New Cursor(My.Resources.rightside.Handle)
+                    Form1.Cursor = iconCursor(My.Resources.rightside)
                 Else
                     Form1.Cursor = Cursors.Default
                 End If

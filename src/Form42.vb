@@ -1,0 +1,3 @@
+Public Class Form42
+
+End Class

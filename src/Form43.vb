@@ -1,0 +1,3 @@
+Public Class Form43
+
+End Class

@@ -1,0 +1,78 @@
+Public Class ArchiveUrlTests
+    Private Shared Function Data(ByVal name As String, <Runtime.CompilerServices.CallerFilePath> Optional ByVal src As String = "") As String
+        Return Path.Combine(Path.GetDirectoryName(src), "data", name)
+    End Function
+
+    ' As the File menu after its dialog: the archive is unpacked (zip in-process, rar/lzh through the
+    ' stand-in DLLs and Debian's unar/lhasa) and its one book is read. rar/lzh have no free creator,
+    ' so those two are small stored archives in tests/data.
+    <Theory>
+    <InlineData("zip")> <InlineData("rar")> <InlineData("lzh")>
+    Public Sub ArchivedBookOpens(ByVal ext As String)
+        UI.Run(Sub()
+                   UI.StartProgram()
+                   Dim arc = Path.Combine(Path.GetDirectoryName(WriteText("a", "")), "book." & ext)
+                   If ext = "zip" Then
+                       Dim txt = WriteText("book.txt", "吾輩は猫である。" & vbCrLf, Text.Encoding.GetEncoding(932))
+                       Process.Start(New ProcessStartInfo("zip", "-jq """ & arc & """ """ & txt & """") With {.UseShellExecute = False}).WaitForExit()
+                   Else
+                       File.Copy(Data("book." & ext), arc)
+                   End If
+                   fileNewOpen(arc)
+                   Assert.Equal(1, fileNewOpenReturnMode)
+                   Assert.Equal("[" & ext & "] book.txt", fileNameString)
+                   Assert.Equal(arc, currentArchiveFilePath)
+               End Sub)
+    End Sub
+
+    ' A page on 127.0.0.1 typed into the URL window: 移動, DraroDorで読む, then テキストとして保存
+    ' (its save dialog answered with the name it offers) puts the saved text at the top of history.
+    <Fact>
+    Public Sub WebPageOpensAndLandsInHistoryAfterSaving()
+        Dim dir = Path.GetDirectoryName(WriteText("a", ""))
+        Dim url = "http://127.0.0.1:" & (18000 + New Random().Next(1000)) & "/neko.html"
+        Dim page = Text.Encoding.UTF8.GetBytes("<html><head><title>猫</title></head><body><p>吾輩は猫である。</p></body></html>")
+        Dim listener As New Net.HttpListener
+        listener.Prefixes.Add(Left(url, url.Length - 9))
+        listener.Start()
+        Dim server As New Threading.Thread(Sub()
+                                               Try
+                                                   Do
+                                                       Dim c = listener.GetContext()
+                                                       c.Response.OutputStream.Write(page, 0, page.Length)
+                                                       c.Response.Close()
+                                                   Loop
+                                               Catch
+                                               End Try
+                                           End Sub) With {.IsBackground = True}
+        server.Start()
+        Try
+            UI.Run(Sub()
+                       UI.StartProgram()
+                       xchkUrlSaveFlag = True
+                       downloadDirectory = dir
+                       cForm25.Show() : UI.Pump()
+                       cForm25.ComboBox1.Text = url
+                       cForm25.setMessage_buttons()
+                       cForm25.btnJump.PerformClick()
+                       cForm25.btnOpen.PerformClick()
+                       Assert.Equal("(" & url & ")", fileNameString)
+                       Dim answer As New Timer With {.Interval = 300}
+                       AddHandler answer.Tick, Sub()
+                                                   For Each f As Form In Application.OpenForms
+                                                       If f.GetType().Assembly Is GetType(Form).Assembly AndAlso f.AcceptButton IsNot Nothing Then answer.Stop() : f.AcceptButton.PerformClick() : Exit For
+                                                   Next
+                                               End Sub
+                       answer.Start()
+                       cForm25.btnSave.PerformClick()
+                       answer.Stop()
+                       Dim saved = Path.Combine(dir, "猫.txt")
+                       Assert.True(File.Exists(saved))
+                       Assert.Equal(saved, Mid(history(0).filePath, 3))
+                       cForm25.Hide()
+                   End Sub)
+        Finally
+            listener.Close()
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,25 @@
+Public Class RoutinesTests
+    ' HTMLProcess reads the page in the encoding GetCode tells and writes it out as Shift_JIS.
+    <Theory>
+    <InlineData(932)> <InlineData(51932)> <InlineData(50220)> <InlineData(65001)>
+    Public Sub HtmlIsReadInTheEncodingGetCodeTells(ByVal cp As Integer)
+        Dim body = "吾輩は猫である。名前はまだ無い。"
+        Dim enc = If(cp = 65001, New Text.UTF8Encoding(False), Text.Encoding.GetEncoding(cp))
+        currentFilePath = WriteText("a.html", "<html><body><p>" & body & "</p></body></html>", enc)
+        tempFilePath = currentFilePath & ".txt"
+        Assert.Equal(1, HTMLProcess())
+        Assert.Contains(body, File.ReadAllText(tempFilePath, Text.Encoding.GetEncoding(932)))
+    End Sub
+
+    <Fact>
+    Public Sub IsUnicodeIsFalseForMissingEmptyAndLockedFiles()
+        Dim p = WriteText("u.txt", "吾輩は猫である")
+        Assert.True(isUnicode(p))
+        Assert.False(isUnicode(p & ".none"))
+        Using fs As New FileStream(p, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Assert.False(isUnicode(p))
+        End Using
+        File.WriteAllBytes(p, New Byte() {})
+        Assert.False(isUnicode(p))
+    End Sub
+End Class
