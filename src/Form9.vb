@@ -4,7 +4,7 @@ Public Class Form9
 
         'リンク先
         LinkLabel1.LinkVisited = True
-        System.Diagnostics.Process.Start("http://www.freeware-site.example/apps")    'リンク先
+        If IO.Path.DirectorySeparatorChar = "/" Then System.Diagnostics.Process.Start("xdg-open", "http://www.freeware-site.example/apps") Else System.Diagnostics.Process.Start("http://www.freeware-site.example/apps")    'リンク先
 
     End Sub
 

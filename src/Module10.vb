@@ -15,6 +15,7 @@ Module Module10
         g.DrawImage(scr, scr.GetBounds(GraphicsUnit.Pixel))
 
         Try
+            saveFileName = saveFileName.Replace("\", "/")
             Select Case saveType
                 Case "JPG"
                     '   JPGの画質の値

@@ -373,7 +373,7 @@ Module Module18_読み込み_展開
 
             ' Only the file name is passed on, so save_ini_file decides the folder.
             settingFileName = System.IO.Path.GetFileName(FileName)
-            save_ini_file(1, settingFileName)
+            save_ini_file(1, FileName)
 
         End If
 
@@ -401,7 +401,7 @@ Module Module18_読み込み_展開
                 Dim saveFullScreenMode As Boolean
                 ' Full-screen mode is left before reloading and restored afterwards.
                 If _bScreenMode = True Then toNormalScreenMode(1) : saveFullScreenMode = True Else saveFullScreenMode = False
-                load_ini_file(1, settingFileName)
+                load_ini_file(1, FileName)
                 ' A saved fullLineSize of 0 is derived: double lineSize in two-page mode
                 ' (wPageMode -1), else lineSize.
                 If fullLineSize = 0 Then If wPageMode = -1 Then fullLineSize = lineSize * 2 Else fullLineSize = lineSize

@@ -325,13 +325,13 @@ Module Module20_諸機能実行
                     ' passed as separate arguments.
                     If LCase(Left(cc0, 7)) = "http://" Or
                         LCase(Left(cc0, 8)) = "https://" Then
-                        System.Diagnostics.Process.Start(cc0 & pp0)
+                        If IO.Path.DirectorySeparatorChar = "/" Then System.Diagnostics.Process.Start("xdg-open", cc0 & pp0) Else System.Diagnostics.Process.Start(cc0 & pp0)
                     Else
                         System.Diagnostics.Process.Start(cc0, pp0)
                     End If
 
                 Else
-                    System.Diagnostics.Process.Start(cc0)
+                    If IO.Path.DirectorySeparatorChar = "/" And LCase(cc0) Like "http*://*" Then System.Diagnostics.Process.Start("xdg-open", cc0) Else System.Diagnostics.Process.Start(cc0)
                 End If
             Else
                 MessageBox.Show("実行プログラムが設定されていません　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -205,7 +205,7 @@ lpEnd:
                 '行の途中からの地付き・字上げ
                 Dim tw As Integer = fCountStringBytes(Mid(lpText, jpos, n - jpos + 1))
                 If e = n And ind + fCountStringBytes(Mid(lpText, s, jpos - s)) + tw <= jw Then
-                    jo = jw - tw : jop = jpos - s + 1
+                    jo = jw - tw - fCountStringBytes(Mid(lpText, s, jpos - s)) : jop = jpos - s + 1
                 Else
                     e = jpos - 1
                 End If

@@ -1383,7 +1383,7 @@ Module Module38
                                     ' still drawn.
                                     Try
                                         Dim imx, imy As Integer
-                                        Dim Image1 As System.Drawing.Image = Image.FromFile(Path.GetDirectoryName(currentFilePath) + "\" + str1)
+                                        Dim Image1 As System.Drawing.Image = Image.FromFile((Path.GetDirectoryName(currentFilePath) + "\" + str1).Replace("\", "/"))
                                         Dim imageWidth As Object
                                         Dim imageHeight As Object = Image1.Height
                                         imageWidth = Image1.Width

@@ -42,7 +42,7 @@ Module Module5_画像
         ' line mm instead of raising.
         On Error GoTo READ_ERROR
 
-        Dim orgImage As Image = Image.FromFile(Path.GetDirectoryName(currentFilePath) & "\" & fileName)
+        Dim orgImage As Image = Image.FromFile((Path.GetDirectoryName(currentFilePath) & "\" & fileName).Replace("\", "/"))
 
         ' Mode 0 ignores pWidth and pHeight. It fits the picture to the text area, or to the
         ' screen or picture box when full size is checked, keeping its aspect ratio.
@@ -210,7 +210,7 @@ READ_ERROR:
         ' PictureBox keeps.
         Dim bmap As New Bitmap(Form10.PictureBox1.Width, Form10.PictureBox1.Height)
         Dim g As Graphics = Graphics.FromImage(bmap)
-        Dim img As Object = New Bitmap(chuukiPicturePath)
+        Dim img As Object = New Bitmap(chuukiPicturePath.Replace("\", "/"))
         g.InterpolationMode = InterpolationMode.HighQualityBicubic
         g.DrawImage(img, 0, 0, pictWidth, pictHeight)
         img.Dispose()

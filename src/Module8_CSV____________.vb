@@ -223,7 +223,7 @@ Module Module8_CSVファイル
     Private Function IsInsideFolder(ByVal baseDir As String, ByVal targetPath As String) As Boolean
         Try
             Dim root As String = System.IO.Path.GetFullPath(baseDir & "\")
-            If Not root.EndsWith("\") Then root = root & "\"
+            If Not root.EndsWith(IO.Path.DirectorySeparatorChar) Then root = root & IO.Path.DirectorySeparatorChar
             Dim full As String = System.IO.Path.GetFullPath(targetPath)
             Return full.StartsWith(root, StringComparison.OrdinalIgnoreCase)
         Catch
