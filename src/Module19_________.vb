@@ -1221,7 +1221,6 @@ Module Module19_移動_サイズ変更
 		If prevFormState = FormWindowState.Maximized Then Form1.WindowState = FormWindowState.Normal
 		Form1.FormBorderStyle = FormBorderStyle.Sizable
 		Form1.WindowState = prevFormState
-		If prevFormState = FormWindowState.Normal Then Form1.ClientSize = prevFormSize
 		_bScreenMode = False
 		' The full-screen font size and line count are kept for the next toFullScreenMode, and
 		' fullPrevWPmode records the spread state they belong to.

@@ -7,6 +7,7 @@ Partial Module Module3
         If lineProcessMode <> 1 Then Exit Sub
         'ここから見出しの本文を集める
         If kokokaraMidashiChuukiFlag > 0 And kokokaraMidashiChuukiPtr <= maxMidashiChuukiPtr Then midashiChuukiString(kokokaraMidashiChuukiPtr) &= midashiBuff
+        If lpOrg = 0 Then chuuouMode = 0
         If chuuouMode = 2 Then lpBCenter() : chuuouMode = 0
     End Sub
 

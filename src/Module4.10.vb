@@ -160,7 +160,7 @@ Partial Module Module4
             g.RotateTransform(-90)
         End If
 
-        g.DrawString(ch, fmtFont, fontBr, 0, 0, sf)
+        g.DrawString(ch, fmtFont, fontBr, vX(ch, fmtFont, sf), 0, sf)
         ' The transform is reset after each draw so the next draw starts from identity. This also
         ' clears any transform the caller had set on g.
         g.ResetTransform()
@@ -200,7 +200,7 @@ Partial Module Module4
             Else
                 fontBr = New SolidBrush(Color.FromArgb(CInt(255 * rubyEmphasizeLevel / 10), rubyFontColor_R, rubyFontColor_G, rubyFontColor_B))
             End If
-            g.DrawString(ch, fmtFont, fontBr, 0, 0, sf)
+            g.DrawString(ch, fmtFont, fontBr, vX(ch, fmtFont, sf), 0, sf)
             g.ResetTransform()
         End If
 
@@ -278,7 +278,7 @@ Partial Module Module4
         ' rotation set above. That is what stretches the long mark.
         g.ScaleTransform(1, 2)
 
-        g.DrawString(ch, fmtFont, fontBr, 0, 0, sf)
+        g.DrawString(ch, fmtFont, fontBr, vX(ch, fmtFont, sf), 0, sf)
         g.ResetTransform()
 
         'ルビ強調描画
@@ -299,7 +299,7 @@ Partial Module Module4
             Else
                 fontBr = New SolidBrush(Color.FromArgb(CInt(255 * rubyEmphasizeLevel / 10), rubyFontColor_R, rubyFontColor_G, rubyFontColor_B))
             End If
-            g.DrawString(ch, fmtFont, fontBr, 0, 0, sf)
+            g.DrawString(ch, fmtFont, fontBr, vX(ch, fmtFont, sf), 0, sf)
             g.ResetTransform()
         End If
 

@@ -105,7 +105,7 @@ Partial Module Module4
         ' when fontMagni is 1. The X offset is scaled by zoom, but xxOffsetX2 is not.
         g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xxOffsetX1 * fontMagni + xxOffsetY1 + mainFontSize / 20 * fontMagni - mainFontSize / 24 * fontMagni - mainFontSize * (fontMagni - 1) + mainFontSize * 0.3 * fontMagni, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + xxOffsetX2 + xxOffsetY2 - mainFontSize / 10 * fontMagni - xxOffsetY3 - mainFontSize * 1.1 * fontMagni - (nn * (fontMagni - 1) * mainFontSize) + mainFontSize * 0.11 * fontMagni)
         g.ScaleTransform(1, 1)
-        g.DrawString(ch, drawFontName1, myBrush1, 0, 0, myStringFormat1)
+        g.DrawString(ch, drawFontName1, myBrush1, vX(ch, drawFontName1, myStringFormat1), 0, myStringFormat1)
         ' Resetting keeps the next character's translation from stacking on this one.
         g.ResetTransform()
 
@@ -116,7 +116,7 @@ Partial Module Module4
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xxOffsetX1 * fontMagni + xxOffsetY1 + mainFontSize / 20 * fontMagni - mainFontSize / 24 * fontMagni - mainFontSize * (fontMagni - 1) + mainFontSize * 0.3 * fontMagni, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + xxOffsetX2 + xxOffsetY2 - mainFontSize / 10 * fontMagni - xxOffsetY3 - mainFontSize * 1.1 * fontMagni - (nn * (fontMagni - 1) * mainFontSize) + mainFontSize * 0.11 * fontMagni)
             g.ScaleTransform(1, 1)
             myBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, drawFontName1, myBrush1, 0, 0, myStringFormat1)
+            g.DrawString(ch, drawFontName1, myBrush1, vX(ch, drawFontName1, myStringFormat1), 0, myStringFormat1)
             g.ResetTransform()
         End If
 

@@ -385,7 +385,7 @@ LABEL1:
             End If
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + betu2 - mainFontSize * (fontMagni - 1) - mainFontSize * tate + xxNaiyouOffset, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + betu_kk - betu1 + naiyou + shift - mainFontSize * yoko + yyNaiyouOffset)
             g.ScaleTransform(1, 1)
-            g.DrawString(ch, drawFont, drawBrush, 0, 0, sf)
+            g.DrawString(ch, drawFont, drawBrush, vX(ch, drawFont, sf), 0, sf)
             g.ResetTransform()
             If xchkMainEmphasize = True Then
                 g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + betu2 - mainFontSize * (fontMagni - 1) - mainFontSize * tate + xxNaiyouOffset, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + betu_kk - betu1 + naiyou + shift - mainFontSize * yoko + yyNaiyouOffset)
@@ -393,7 +393,7 @@ LABEL1:
                 ' Alpha is 255 * level / 10, so mainEmphasizeLevel must stay within 0 to 10.
                 ' Color.FromArgb throws above 255. Level 3 gives 76.5, which rounds to 76.
                 drawBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-                g.DrawString(ch, drawFont, drawBrush, 0, 0, sf)
+                g.DrawString(ch, drawFont, drawBrush, vX(ch, drawFont, sf), 0, sf)
                 g.ResetTransform()
             End If
             GoTo LABEL2
@@ -569,7 +569,7 @@ LABEL1:
             g.ScaleTransform(0.8, 0.8)
         End If
 
-        g.DrawString(ch, drawFont, drawBrush, 0, 0, sf)
+        g.DrawString(ch, drawFont, drawBrush, vX(ch, drawFont, sf), 0, sf)
         ' Transforms accumulate on the shared g, so the reset must come before any later draw.
         g.ResetTransform()
 
@@ -590,7 +590,7 @@ LABEL1:
                 End If
                 drawBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
 
-                g.DrawString(ch, drawFont, drawBrush, 0, 0, sf)
+                g.DrawString(ch, drawFont, drawBrush, vX(ch, drawFont, sf), 0, sf)
                 g.ResetTransform()
             End If
         End If
@@ -606,5 +606,11 @@ LABEL2:
         sf.Dispose()
         drawFont.Dispose()
     End Sub
+
+    ' Mono (libgdiplus) ends DirectionVertical text at the layout point, Windows starts it there:
+    ' the x to pass so that it starts there under Mono too (0 on Windows).
+    Public Function vX(ByVal s As String, ByVal f As Font, ByVal sf As StringFormat) As Single
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Return -g.MeasureString(s, f, New PointF(0, 0), sf).Height
+    End Function
 
 End Module

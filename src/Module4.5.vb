@@ -96,7 +96,7 @@ Partial Module Module4
         g.RotateTransform(90.0F)
 
         '文字列を描く
-        g.DrawString(ch, fnt, sb, 0F, 0F, sf)
+        g.DrawString(ch, fnt, sb, vX(ch, fnt, sf), 0, sf)
         '変換をリセットする
         g.ResetTransform()
 
@@ -112,7 +112,7 @@ Partial Module Module4
             ' Alpha is 255 × mainEmphasizeLevel / 10, so the level must stay within 0–10 or
             ' FromArgb throws; level 5 gives 127.5, which CInt rounds to 128.
             sb = New SolidBrush(Color.FromArgb(CInt(255 * mainEmphasizeLevel / 10), brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, fnt, sb, 0F, 0F, sf)
+            g.DrawString(ch, fnt, sb, vX(ch, fnt, sf), 0, sf)
             '変換をリセットする
             g.ResetTransform()
         End If

@@ -487,7 +487,7 @@ Partial Module Module4
         ' the computed target point rather than about the page origin.
         g.RotateTransform(270.0!)   'RotateTransformメソッドで座標を左に90度回転する
         '文字列の描画
-        g.DrawString(ch, fontM, hbrush, 0, 0, strForm)
+        g.DrawString(ch, fontM, hbrush, vX(ch, fontM, strForm), 0, strForm)
         ' Without this reset, the next character's translation and rotation would stack on this
         ' one.
         g.ResetTransform()
@@ -507,7 +507,7 @@ Partial Module Module4
 
 
             hbrush = New SolidBrush(Color.FromArgb(CInt(255 * mainEmphasizeLevel / 10), brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, fontM, hbrush, 0, 0, strForm)
+            g.DrawString(ch, fontM, hbrush, vX(ch, fontM, strForm), 0, strForm)
             g.ResetTransform()
         End If
         '後始末

@@ -103,7 +103,7 @@ Partial Module Module4
                               - mainFontSize * (fontMagni - 1)), _
                               CSng(topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + ty - mainFontSize / 2 * fontMagni - rr))
         g.ScaleTransform(1.0F, 1.0F)
-        g.DrawString(ch, fnt, bb, 0, 0, sf)
+        g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
         ' Resetting keeps the next TranslateTransform from adding onto this one.
         g.ResetTransform()
 
@@ -116,7 +116,7 @@ Partial Module Module4
             ' 127.5, which converts to 128. Color.FromArgb throws outside 0 to 255, so the level
             ' must stay between 0 and 10.
             bb = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, fnt, bb, 0, 0, sf)
+            g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
 
             g.ResetTransform()
         End If
@@ -212,7 +212,7 @@ Partial Module Module4
                        CSng(topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + ty + mainFontSize / 2 * fontMagni - rr))
 
         g.ScaleTransform(1.0F, 1.0F)
-        g.DrawString(ch, fnt, bb, 0, 0, sf)
+        g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
         g.ResetTransform()
 
         If xchkMainEmphasize = True Then
@@ -221,7 +221,7 @@ Partial Module Module4
                        CSng(topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + ty + mainFontSize / 2 * fontMagni - rr))
             g.ScaleTransform(1.0F, 1.0F)
             bb = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, fnt, bb, 0, 0, sf)
+            g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
             g.ResetTransform()
         End If
 
@@ -337,7 +337,7 @@ Partial Module Module4
         ' page origin.
         g.RotateTransform(90)
 
-        g.DrawString(ch, fnt, bb, 0, 0, sf)
+        g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
         g.ResetTransform()
 
         If xchkMainEmphasize = True Then
@@ -355,7 +355,7 @@ Partial Module Module4
             g.ScaleTransform(1.0F, 1.0F)
             g.RotateTransform(90)
             bb = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, fnt, bb, 0, 0, sf)
+            g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
 
             g.ResetTransform()
         End If

@@ -115,7 +115,7 @@ Partial Module Module4
         ' The translation must come before the rotation, so the glyph turns about its own cell
         ' origin and not the page origin.
         g.RotateTransform(90)
-        g.DrawString(ch, MS_Mincho, solidBrush, 0, 0, sf)
+        g.DrawString(ch, MS_Mincho, solidBrush, vX(ch, MS_Mincho, sf), 0, sf)
         ' Reset the transform so the next draw does not inherit this one.
         g.ResetTransform()
 
@@ -131,7 +131,7 @@ Partial Module Module4
             ' Alpha is 255 * level / 10, so level 5 gives 128. The level must stay within 0 to 10,
             ' or FromArgb throws.
             solidBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, MS_Mincho, solidBrush, 0, 0, sf)
+            g.DrawString(ch, MS_Mincho, solidBrush, vX(ch, MS_Mincho, sf), 0, sf)
             g.ResetTransform()
         End If
         ' Only a bracket is remembered. Anything else clears prevCh, so the pull-up applies only
@@ -185,7 +185,7 @@ Partial Module Module4
         ' The vertical scale is 2 plus the gap over the font size. For example, size 22 with
         ' characterSpace 0 and magnification 1 gives 2 + 2.42/22 ≈ 2.11.
         g.ScaleTransform(1.0 * fontMagni, (2 + (characterSpace + mainFontSize * 0.11) / mainFontSize) * fontMagni)
-        g.DrawString(ch, MS_Mincho, solidBrush, 0, 0, sf)
+        g.DrawString(ch, MS_Mincho, solidBrush, vX(ch, MS_Mincho, sf), 0, sf)
         g.ResetTransform()
 
         'オプション処理
@@ -193,7 +193,7 @@ Partial Module Module4
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xx2 * fontMagni - mainFontSize * (fontMagni - 1), topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + yy2 - mainFontSize * fontMagni * 0.25)
             g.ScaleTransform(1.0 * fontMagni, (2 + (characterSpace + mainFontSize * 0.11) / mainFontSize) * fontMagni)
             solidBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
-            g.DrawString(ch, MS_Mincho, solidBrush, 0, 0, sf)
+            g.DrawString(ch, MS_Mincho, solidBrush, vX(ch, MS_Mincho, sf), 0, sf)
             g.ResetTransform()
         End If
         ' A stretched character never starts bracket spacing for the next one.
@@ -274,7 +274,7 @@ Partial Module Module4
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) - rubyFontSize * 1 + 3 + xxOffset + autoRubyShiftX - mainFontSize * (fontMagni - 1) - tmp2 - 3, topMargin + tmp + yyOffset + userRubyYYOffset + 2)
         End If
         g.ScaleTransform(1, 1)
-        g.DrawString(ch, rubi_Mincho, solidBrush, 0, 0, sf)
+        g.DrawString(ch, rubi_Mincho, solidBrush, vX(ch, rubi_Mincho, sf), 0, sf)
         g.ResetTransform()
 
         If xchkRubyEmphasize = True Then
@@ -285,7 +285,7 @@ Partial Module Module4
             End If
             g.ScaleTransform(1, 1)
             solidBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
-            g.DrawString(ch, rubi_Mincho, solidBrush, 0, 0, sf)
+            g.DrawString(ch, rubi_Mincho, solidBrush, vX(ch, rubi_Mincho, sf), 0, sf)
             g.ResetTransform()
         End If
 

@@ -26,7 +26,7 @@ Partial Module Module4
         'ルビの書き出し
         g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))) + (mainFontSize * 0.5) - (rubyFontSize * 0.5) + autoRubyShiftX, (topMargin + tPosOffsetTmp + userRubyYYOffset))
         g.ScaleTransform(1, 1)
-        g.DrawString(ch, rubyFontType, rubyBrush, 0, 0, fmt)
+        g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
         ' TranslateTransform adds to the current transform, so without this reset the next
         ' translate would be offset by this one.
         g.ResetTransform()
@@ -38,7 +38,7 @@ Partial Module Module4
             ' is 255 * rubyEmphasizeLevel / 10, so level 4 gives 102. Levels outside 0 to 10 push
             ' alpha out of 0 to 255, and Color.FromArgb then throws.
             RubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
-            g.DrawString(ch, rubyFontType, rubyBrush, 0, 0, fmt)
+            g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
         End If
         'メモリ開放
@@ -69,14 +69,14 @@ Partial Module Module4
         'ルビの書き出し
         g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))) + (mainFontSize * 0.5), (topMargin + tPosOffsetTmp + userRubyYYOffset))
         g.ScaleTransform(1, 1)
-        g.DrawString(ch, rubyFontType, rubyBrush, 0, 0, fmt)
+        g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
         g.ResetTransform()
         If xchkRubyEmphasize = True Then
             'ルビの書き出し
             g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))) + (mainFontSize * 0.5), (topMargin + tPosOffsetTmp + userRubyYYOffset))
             g.ScaleTransform(1, 1)
             RubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
-            g.DrawString(ch, rubyFontType, rubyBrush, 0, 0, fmt)
+            g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
         End If
         'メモリ開放
@@ -106,14 +106,14 @@ Partial Module Module4
         'ルビの書き出し
         g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))), (topMargin + tPosOffsetTmp + userRubyYYOffset))
         g.ScaleTransform(1, 1)
-        g.DrawString(ch, rubyFontType, rubyBrush, 0, 0, fmt)
+        g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
         g.ResetTransform()
         If xchkRubyEmphasize = True Then
             'ルビの書き出し
             g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))), (topMargin + tPosOffsetTmp + userRubyYYOffset))
             g.ScaleTransform(1, 1)
             RubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
-            g.DrawString(ch, rubyFontType, rubyBrush, 0, 0, fmt)
+            g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
         End If
         'メモリ開放
@@ -150,14 +150,14 @@ Partial Module Module4
             chTmp = Mid(ch, ii, 1)
             g.TranslateTransform(xxTmp, yyTmp)
             g.ScaleTransform(1, 1)
-            g.DrawString(chTmp, rubyFontType, rubyBrush, 0, 0, fmt)
+            g.DrawString(chTmp, rubyFontType, rubyBrush, vX(chTmp, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
             If xchkRubyEmphasize = True Then
                 'ルビの書き出し
                 g.TranslateTransform(xxTmp, yyTmp)
                 g.ScaleTransform(1, 1)
                 rubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, kaeritenColor_R, kaeritenColor_G, kaeritenColor_B))
-                g.DrawString(chTmp, rubyFontType, rubyBrush, 0, 0, fmt)
+                g.DrawString(chTmp, rubyFontType, rubyBrush, vX(chTmp, rubyFontType, fmt), 0, fmt)
                 g.ResetTransform()
             End If
 
@@ -195,14 +195,14 @@ Partial Module Module4
             chTmp = Mid(ch, ii, 1)
             g.TranslateTransform(xxTmp, yyTmp)
             g.ScaleTransform(1, 1)
-            g.DrawString(chTmp, rubyFontType, rubyBrush, 0, 0, fmt)
+            g.DrawString(chTmp, rubyFontType, rubyBrush, vX(chTmp, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
             If xchkRubyEmphasize = True Then
                 'ルビの書き出し
                 g.TranslateTransform(xxTmp, yyTmp)
                 g.ScaleTransform(1, 1)
                 rubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, kaeritenColor_R, kaeritenColor_G, kaeritenColor_B))
-                g.DrawString(chTmp, rubyFontType, rubyBrush, 0, 0, fmt)
+                g.DrawString(chTmp, rubyFontType, rubyBrush, vX(chTmp, rubyFontType, fmt), 0, fmt)
                 g.ResetTransform()
             End If
 

@@ -668,9 +668,9 @@ Partial Module Module4
             ' ﾟ is drawn as the real degree sign. The half-width form only served the padding and
             ' spacing checks.
             If c = "ﾟ" Then
-                g.DrawString("°", g1, sb1, 0, 0, sf1)
+                g.DrawString("°", g1, sb1, vX("°", g1, sf1), 0, sf1)
             Else
-                g.DrawString(c, g1, sb1, 0, 0, sf1)
+                g.DrawString(c, g1, sb1, vX(c, g1, sf1), 0, sf1)
             End If
 
             ' Transforms accumulate on g. Resetting keeps the next character from being placed
@@ -706,9 +706,9 @@ Partial Module Module4
                 sb1 = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
 
                 If c = "ﾟ" Then
-                    g.DrawString("°", g1, sb1, 0, 0, sf1)
+                    g.DrawString("°", g1, sb1, vX("°", g1, sf1), 0, sf1)
                 Else
-                    g.DrawString(c, g1, sb1, 0, 0, sf1)
+                    g.DrawString(c, g1, sb1, vX(c, g1, sf1), 0, sf1)
                 End If
 
                 g.ResetTransform()

@@ -209,7 +209,7 @@ Partial Module Module4
 				g.RotateTransform(270)									'時計回りに270度回転
 			End If
 
-			g.DrawString(txt, mainFont, myBrush, 0, 0, sf)	'文字列を座標　x:0 y:0に描く
+			g.DrawString(txt, mainFont, myBrush, vX(txt, mainFont, sf), 0, sf)	'文字列を座標　x:0 y:0に描く
 
 			' Transforms accumulate, so they are reset before the next character is placed.
 			g.ResetTransform()														'変換行列をリセット
@@ -235,7 +235,7 @@ Partial Module Module4
 				' gives 128 and level 10 is opaque. A level above 10 pushes alpha past 255, which
 				' FromArgb rejects.
 				myBrush = New SolidBrush(Color.FromArgb(CInt((&HFF * mainEmphasizeLevel) / 10), brashColor_R, brashColor_G, brashColor_B))	'テキストを描く時の色の設定
-				g.DrawString(txt, mainFont, myBrush, 0, 0, sf)	'文字列を座標　x:0 y:0に描く
+				g.DrawString(txt, mainFont, myBrush, vX(txt, mainFont, sf), 0, sf)	'文字列を座標　x:0 y:0に描く
 
 				g.ResetTransform()
 

@@ -173,13 +173,13 @@ Module Module8_CSVファイル
         Dim fn As Integer
 
         fn = FreeFile()
-        FileOpen(fn, chuukiPicturePath, OpenMode.Input)
+        Dim sr As New IO.StreamReader(chuukiPicturePath, Text.Encoding.GetEncoding(932))
 
-        Do Until EOF(1)
-            Form15.TextBox1.Text = Form15.TextBox1.Text + vbCrLf + LineInput(fn)
+        Do Until sr.EndOfStream
+            Form15.TextBox1.Text = Form15.TextBox1.Text + vbCrLf + sr.ReadLine()
         Loop
 
-        FileClose(fn)
+        sr.Close()
 
         Dim tt As Single
 

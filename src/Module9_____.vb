@@ -205,7 +205,7 @@ Module Module9_書庫
         End If
 
         '書庫を展開する
-        res = Unrar(0, String.Format("-x {0} {1} *", archiveFile, extractDir), Nothing, 0)
+        res = Unrar(0, String.Format("-x {0} {1} *", archiveFile, extractDir), "", 0) ' Mono: Nothing の ByRef 文字列は戻りで落ちる
         If res = 0 Then
 
         Else
@@ -272,7 +272,7 @@ Module Module9_書庫
         End If
 
         '書庫を展開する
-        res = Unlha(0, String.Format("x {0} {1} *", archiveFile, extractDir), Nothing, 0)
+        res = Unlha(0, String.Format("x {0} {1} *", archiveFile, extractDir), "", 0) ' Mono: Nothing の ByRef 文字列は戻りで落ちる
         If res = 0 Then
 
         Else

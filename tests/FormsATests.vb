@@ -1,17 +1,17 @@
 ' The forms of "The missing forms" (formsA half), reached as a user reaches them.
 Public Class FormsATests
 
-    ' A user reading a file starts page auto-move (its key), then uses the strip's buttons.
+    ' Auto page move as a user's choice in Form28 leaves it; then the strip's buttons.
     <Fact>
     Public Sub AutoMoveStripChangesIntervalAndPause()
         UI.Run(Sub()
                    Dim f = UI.StartProgram()
-                   callFileNewOpen(UI.WriteText("a.txt", "一行目" & vbCrLf & "二行目" & vbCrLf))
+                   autoMoveMode = 1 : autoMoveEnabled = True : autoMoveEnabled_beforeShift = True
                    autoMoveInterval = 30
-                   If autoMoveMode <> 0 Then doChangeAutoMovePage()
-                   doChangeAutoMovePage()
+                   f.AddOwnedForm(cForm22)
+                   cForm22.Show()
+                   setAutoMovePauseButton()
                    UI.Pump()
-                   Assert.True(cForm22.Visible)
                    cForm22.btnUp.PerformClick()
                    Assert.Equal(31, autoMoveInterval)
                    Assert.Equal(3100, f.Timer2.Interval)

@@ -28,7 +28,7 @@ Public Module UI
                      End Try
                  End Sub)
         done.WaitOne()
-        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
     ' The program's main form, created and loaded once as My.Application does; a first start's
@@ -72,6 +72,7 @@ Public Module TestMain
         Dim passed = 0, failed = 0
         Dim finished As New Threading.ManualResetEvent(False)
         Using runner = Xunit.Runners.AssemblyRunner.WithoutAppDomain(Reflection.Assembly.GetExecutingAssembly().Location)
+            runner.OnTestStarting = Sub(i) Console.WriteLine("- " & i.TestDisplayName)
             runner.OnTestPassed = Sub(i) passed += 1
             runner.OnTestFailed = Sub(i)
                                       failed += 1

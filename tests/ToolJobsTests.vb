@@ -22,7 +22,7 @@ Public Class ToolJobsTests
     End Sub
 
     Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
     Private Shared Sub Key(ByVal k As Keys)
@@ -55,6 +55,10 @@ Public Class ToolJobsTests
         Return {}
     End Function
 
+    Private Shared Function Rows(ByVal n As Integer, ByVal s As String) As String
+        Return String.Concat(Enumerable.Repeat(s & vbCrLf, n))
+    End Function
+
     Private Shared Function Index(ByVal s As String) As Integer
         Return Enumerable.Range(0, lastLine + 1).First(Function(i) line(i).dataStr = s)
     End Function
@@ -64,8 +68,8 @@ Public Class ToolJobsTests
     <Fact>
     Public Sub SearchFindsWordsBreaksBlankLinesAndPages()
         UI.Run(Sub()
-                   Open("はじめ" & vbCrLf & StrDup(60, "本文" & vbCrLf) & "猫がいる" & vbCrLf & vbCrLf & vbCrLf & vbCrLf & "後" & vbCrLf &
-                        StrDup(60, "本文" & vbCrLf) & "［＃改ページ］" & vbCrLf & "次の猫" & vbCrLf)
+                   Open("はじめ" & vbCrLf & Rows(60, "本文") & "猫がいる" & vbCrLf & vbCrLf & vbCrLf & vbCrLf & "後" & vbCrLf &
+                        Rows(60, "本文") & "［＃改ページ］" & vbCrLf & "次の猫" & vbCrLf)
                    Dim f4 = DraroDor.My.MyProject.Forms.Form4
                    Dim keepMode = searchSetPositionMode : searchSetPositionMode = 0
                    doSearchString()
@@ -81,7 +85,7 @@ Public Class ToolJobsTests
                    Assert.Equal("猫", f4.ComboBox1.Items(0))
                    Key(Keys.F3)
                    Assert.Equal(Index("次の猫"), startLine)
-                   Assert.Equal(2D, searchPosition(0))
+                   Assert.Equal(3D, searchPosition(0))
                    Key(Keys.F4)
                    Assert.Equal(Index("猫がいる"), startLine)
                    searchType = 2 : startLine = 0
@@ -213,7 +217,7 @@ Public Class ToolJobsTests
     <Fact>
     Public Sub PageOutputSavesEachPictureType()
         UI.Run(Sub()
-                   Open(StrDup(40, "頁の行" & vbCrLf))
+                   Open(Rows(40, "頁の行"))
                    Dim dir = Path.GetDirectoryName(UI.WriteText("x", ""))
                    savePageEntrance()
                    cForm20.txtSaveFolder.Text = dir
@@ -242,7 +246,7 @@ Public Class ToolJobsTests
     Public Sub AutoAdvanceFromItsWindowAndKeys()
         UI.Run(Sub()
                    Dim f1 = UI.StartProgram()
-                   Open(StrDup(100, "行" & vbCrLf))
+                   Open(Rows(100, "行"))
                    Dim keep = autoMoveInterval
                    autoMoveMode = 0
                    doAutoMoveSetting()
@@ -271,10 +275,13 @@ Public Class ToolJobsTests
         Dim field = Function(n As String) GetType(FileDialog).GetField(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
-                               If Not CType(field("form"), Form).Visible Then Return
-                               t.Stop()
-                               CType(field("fileNameComboBox"), ComboBox).Text = target
-                               CType(field("openSaveButton"), Button).PerformClick()
+                               If CType(field("form"), Form).Visible Then
+                                   CType(field("fileNameComboBox"), ComboBox).Text = target
+                                   CType(field("openSaveButton"), Button).PerformClick()
+                               End If
+                               For Each f In Application.OpenForms.OfType(Of Form).Where(Function(x) x.Modal AndAlso x.Visible AndAlso x IsNot field("form")).ToArray()
+                                   f.DialogResult = DialogResult.OK   ' the missing-font notice after loading
+                               Next
                            End Sub
         t.Start()
         Try
