@@ -265,7 +265,7 @@ Public Class Form25
             Dim streamText As New System.Text.StringBuilder
             Dim encodeText As String
             Dim sr As System.IO.StreamReader
-            ' Matching is on the type name returned by GetCode. Any other encoding is read as
+            ' Matching is on the code page returned by GetCode. Any other encoding is read as
             ' Shift_JIS.
             Select Case encode.CodePage
                 Case 51932

@@ -1346,8 +1346,8 @@ L22:
             clipboardText = newClipboardText
         End If
         Dim sw As System.IO.StreamWriter
-        ' Encoding.Default is the system ANSI code page on .NET Framework.
-        sw = New System.IO.StreamWriter(clipboardFilePath, False, System.Text.Encoding.Default)
+        ' Shift_JIS, the ANSI code page (Encoding.Default) of Japanese Windows; Mono's Default differs.
+        sw = New System.IO.StreamWriter(clipboardFilePath, False, System.Text.Encoding.GetEncoding(932))
         sw.WriteLine(clipboardText)
         sw.Close()
 

@@ -78,8 +78,8 @@ Partial Module Module2
         '読み込み前に変換コードの指定を行う
         Dim encString As String = tmpEncoding1.CodePage
 
-        ' The type name of the returned Encoding is mapped to a name that GetEncoding accepts. Any
-        ' other type falls back to Shift_Jis.
+        ' The code page of the returned Encoding is mapped to a name that GetEncoding accepts. Any
+        ' other code page falls back to Shift_Jis.
         Select Case encString
             Case 51932
                 loadEncode = "euc-jp"

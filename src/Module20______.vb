@@ -773,7 +773,7 @@ Module Module20_諸機能実行
         setAutoMovePauseButton()
         ' The notify icon is made visible before the form hides, so the user can still reach the
         ' hidden reader from the tray.
-        Form1.ShowInTaskbar = False              ' これでタスクバーに表示しなくなります
+        If IO.Path.DirectorySeparatorChar = "\" Then Form1.ShowInTaskbar = False ' これでタスクバーに表示しなくなります (Mono では Load が再発)
         Form1.NotifyIcon1.Visible = True         'アイコンを表示
         hideAndCloseWindows()
         Form1.Hide()

@@ -35,8 +35,8 @@ Module Module6
         Try
             'ＨＴＭＬ読込
             Dim strTextBuilder As New StringBuilder()
-            ' This compares the runtime type name of the detected Encoding. Anything other than
-            ' these three types is read as Shift_JIS.
+            ' This compares the code page of the detected Encoding. Anything other than
+            ' these three is read as Shift_JIS.
             Select Case code.CodePage
                 Case 51932
                     line = "euc-jp"

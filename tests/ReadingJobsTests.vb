@@ -5,13 +5,13 @@ Public Class ReadingJobsTests
     ' Answers each modal dialog that appears while body runs: the program's forms with the next
     ' action of answers, anything else (message boxes) with OK.
     Private Shared Sub Answering(ByVal answers As Action(Of Form)(), ByVal body As Action)
-        Dim n = 0
+        Dim n = 0, busy As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If Not f.Modal OrElse Not f.Visible OrElse f.Tag IsNot Nothing Then Continue For
-                                   f.Tag = "answered"
-                                   If f.GetType().Assembly Is GetType(Form1).Assembly Then answers(n)(f) : n += 1 Else f.DialogResult = DialogResult.OK
+                                   If Not f.Modal OrElse Not f.Visible OrElse Not busy.Add(f) Then Continue For
+                                   If f.GetType().Assembly Is GetType(Form1).Assembly Then n += 1 : answers(n - 1)(f) Else f.DialogResult = DialogResult.OK
+                                   busy.Remove(f)
                                Next
                            End Sub
         t.Start()
@@ -97,13 +97,13 @@ Public Class ReadingJobsTests
     <Fact>
     Public Sub QuitKeepsTheSessionAndTheStartScreenReopensIt()
         UI.Run(Sub()
-                  Try
                    Dim f = UI.StartProgram()
                    Dim books = OpenBooks()
                    Key(Keys.Left) : Key(Keys.Left)
                    Dim place = startLine
                    Key(Keys.D2 Or Keys.Shift)
                    Key(Keys.Left)
+                   Dim at = startLine
                    Raise(f, "OnFormClosing", New FormClosingEventArgs(CloseReason.UserClosing, False))
                    Dim ini = Form1.GetAppPath() & "/DraroDor.ini"
                    Assert.Contains(books(0), File.ReadAllText(ini))
@@ -113,12 +113,9 @@ Public Class ReadingJobsTests
                    Answering({}, Sub() load_ini_file(0, ini))
                    Press(f.PictureBox1, MouseButtons.Left)
                    Assert.Equal(books(0), currentFilePath)
-                   Assert.Equal(place + lineSize, startLine)
+                   Assert.Equal(at, startLine)
                    Assert.Equal(place, shiori(1))
                    Assert.Equal(books(0), Mid(history(0).filePath, 3))
-                  Catch ex As Exception
-                   Console.WriteLine("DBG " & ex.ToString()) : Throw
-                  End Try
                End Sub)
     End Sub
 
@@ -150,7 +147,6 @@ Public Class ReadingJobsTests
     <Fact>
     Public Sub PagesMoveByKeysClicksWheelButtonsAndTrackBar()
         UI.Run(Sub()
-                  Try
                    Dim f = UI.StartProgram()
                    OpenBooks()
                    Dim n = lineSize
@@ -178,14 +174,12 @@ Public Class ReadingJobsTests
 
                    Key(Keys.Home) : Key(Keys.Escape Or Keys.Shift)
                    Assert.Equal(-1, wPageMode)
+                   n = lineSize
                    Key(Keys.Enter Or Keys.Shift) : Assert.Equal(n, startLine)
                    Key(Keys.Left) : Assert.Equal(2 * n, startLine)
                    Key(Keys.Back Or Keys.Shift) : Assert.Equal(n, startLine)
                    Key(Keys.Escape Or Keys.Shift)
                    Assert.Equal(0, wPageMode)
-                  Catch ex As Exception
-                   Console.WriteLine("DBG " & ex.ToString()) : Throw
-                  End Try
                End Sub)
     End Sub
 

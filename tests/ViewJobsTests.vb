@@ -31,6 +31,8 @@ Public Class ViewJobsTests
 
     ' A file dialog answered with a path, or a message box / colour dialog answered with its accept button.
     Private Shared Sub Accept(ByVal f As Form, Optional ByVal path As String = Nothing)
+        ' (Mono's file view makes thumbnails on a thread that calls back into the UI: let it finish first)
+        If path IsNot Nothing Then For i = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
         If path IsNot Nothing Then f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
         CType(If(f.AcceptButton, f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK")), Button).PerformClick()
     End Sub
@@ -82,7 +84,7 @@ Public Class ViewJobsTests
                    Dim here = line(startLine).orgLineNum
                    pageDesign() : UI.Pump()
                    Assert.True(cForm5.Visible)
-                   Dim fs = mainFontSize, lm = leftMarginPercentage
+                   Dim fs = mainFontSize, lm = leftMarginPercentage, fn = mainFontName, cr = mainFontColor_R
                    cForm5.doFontSizeUp()
                    Assert.Equal(fs + 1, mainFontSize)
                    cForm5.btnLeftMarginUp.PerformClick()
@@ -91,7 +93,7 @@ Public Class ViewJobsTests
                    WhileModal(Sub(d) Accept(d), Sub() cForm5.btnMainFontColor.PerformClick())
                    Assert.Equal(0, CInt(mainFontColor_R))
                    Dim font = cForm5.cmbMainFontName.Items.Cast(Of String)().First(Function(n) Mid(n, 3) <> mainFontName)
-                   cForm5.cmbMainFontName.Text = font
+                   WhileModal(Sub(d) Accept(d), Sub() cForm5.cmbMainFontName.Text = font)
                    Assert.Equal(Mid(font, 3), mainFontName)
                    cForm5.btnEnd.PerformClick()
                    Assert.False(cForm5.Visible)
@@ -106,6 +108,67 @@ Public Class ViewJobsTests
                    f1.Width -= 100 : UI.Pump()
                    f1.GetType().GetMethod("OnResizeEnd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f1, {EventArgs.Empty})
                    Assert.True(lineSize < ls) : Assert.True(onPage())
+                   mainFontSize = fs : leftMarginPercentage = lm : leftMargin = lm * fs / 100 : mainFontName = fn : mainFontColor_R = cr
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ImageAndTextViewers()
+        UI.Run(Sub()
+                   Dim t = Open("あ" & vbCrLf)
+                   Dim dir = IO.Path.GetDirectoryName(t)
+                   For Each n In {"a.png", "b.png"}
+                       Using b As New Bitmap(40, 30) : b.Save(IO.Path.Combine(dir, n), Imaging.ImageFormat.Png) : End Using
+                   Next
+                   WhileModal(Sub(d) Accept(d, IO.Path.Combine(dir, "b.png")), Sub() fileShowGraphic())
+                   Dim f18 = DraroDor.My.MyProject.Forms.Form18
+                   Assert.True(f18.Visible) : Assert.Equal("b.png", f18.Text) : Assert.Equal(2, graphicFileListSize) : Assert.Equal(1, thisNumber)
+                   f18.Close()
+                   Dim txt = UI.WriteText("r.txt", "参照一" & vbCrLf & "参照二" & vbCrLf)
+                   WhileModal(Sub(d) Accept(d, txt), Sub() fileShowText())
+                   Dim f19 = DraroDor.My.MyProject.Forms.Form19
+                   Assert.True(f19.Visible) : Assert.Equal(vbCrLf & "参照一" & vbCrLf & "参照二", f19.TextBox1.Text)
+                   Dim size = f19.TextBox1.Font.Size
+                   f19.btnUp.PerformClick()
+                   Assert.Equal(size + 1, f19.TextBox1.Font.Size)
+                   f19.btnDown.PerformClick()
+                   Assert.Equal(size, f19.TextBox1.Font.Size)
+                   f19.Close() : DraroDor.My.MyProject.Forms.Form39.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClipboardTextIsRead()
+        UI.Run(Sub()
+                   Open("あ" & vbCrLf)
+                   Clipboard.SetText("クリップ一" & vbCrLf & "クリップ二")
+                   ' the user declines saving the text to a file
+                   WhileModal(Sub(d) d.Close(), Sub() fileClipboard())
+                   Assert.True(clipboardMode)
+                   Assert.Equal("<clipboard text>", fileNameString)
+                   Assert.Equal("クリップ一", line(0).dataStr) : Assert.Equal("クリップ二", line(1).dataStr)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HistoryReopenMarkDeleteSort()
+        UI.Run(Sub()
+                   Dim a = Open("いち" & vbCrLf, "a.txt"), b = Open("に" & vbCrLf, "b.txt"), c = Open("さん" & vbCrLf, "c.txt")
+                   Dim entry = Function(f3 As Form3, p As String) f3.ComboBox1.Items.Cast(Of String)().First(Function(x) x.EndsWith(p))
+                   WhileModal(Sub(d)
+                                  Dim f3 = TryCast(d, Form3)
+                                  If f3 Is Nothing Then Exit Sub
+                                  f3.ComboBox1.Text = entry(f3, b) : f3.btnOnOffMark2.PerformClick()
+                                  f3.btnSortHistory.PerformClick()
+                                  Assert.Equal(selectedMark & b, CStr(f3.ComboBox1.Items(0)))
+                                  f3.ComboBox1.Text = entry(f3, c) : f3.btnDeleteHistory.PerformClick()
+                                  f3.ComboBox1.Text = entry(f3, a) : f3.btnSelect.PerformClick()
+                              End Sub, Sub() fileHistory())
+                   Assert.Equal(a, currentFilePath)
+                   Assert.Equal("いち", line(0).dataStr)
+                   Dim paths = Enumerable.Range(0, historyCounter).Select(Function(i) history(i).filePath).ToList()
+                   Assert.Contains(selectedMark & b, paths)
+                   Assert.DoesNotContain(paths, Function(x) x.EndsWith(c))
                End Sub)
     End Sub
 End Class
