@@ -86,7 +86,8 @@ Public Class FormsBTests
                    Dim dir = Path.Combine(Path.GetTempPath(), "drarodor-" & Guid.NewGuid().ToString("N"))
                    Directory.CreateDirectory(dir)
                    saveFolder = dir : saveName = "p" : saveType = "PNG" : saveSingleOrSerial = False
-                   cForm20.Show()
+                   cForm20 = New Form20 ' ページ出力をこのセッションで初めて開く
+                   savePageEntrance()
                    cForm20.optSaveSerial.Checked = True
                    cForm20.numStartPage.Value = cForm20.numStartPage.Minimum
                    cForm20.numEndPage.Value = cForm20.numStartPage.Value + 24

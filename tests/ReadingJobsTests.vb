@@ -41,6 +41,7 @@ Public Class ReadingJobsTests
     ' Two books side by side in a fresh folder; the first is opened.
     Private Shared Function OpenBooks() As String()
         Dim f = UI.StartProgram()
+        Cursor.Position = f.PictureBox1.PointToScreen(New Point(f.PictureBox1.Width \ 2, f.PictureBox1.Height \ 2)) ' the pointer rests on the page
         nonAozora = False : insertBlancPage = False : xchkWordWrap = False : previousErrorMessage = "" : autoContinue = False
         Dim a = UI.WriteText("a1.txt", String.Concat(Enumerable.Range(1, 300).Select(Function(i) "一の" & i & "行目。吾輩は猫である。名前はまだ無い。どこで生れたかとんと見当がつかぬ。" & vbCrLf)))
         Dim b = Path.Combine(Path.GetDirectoryName(a), "a2.txt")

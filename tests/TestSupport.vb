@@ -80,7 +80,7 @@ Public Module TestMain
                                   End Sub
             runner.OnExecutionComplete = Sub(i) finished.Set()
             Dim only = Environment.GetEnvironmentVariable("TESTS")
-            If only <> "" Then runner.TestCaseFilter = Function(t) t.TestMethod.TestClass.Class.Name.Contains(only)
+            If only <> "" Then runner.TestCaseFilter = Function(t) only.Split(","c).Any(Function(o) t.DisplayName.Contains(o))
             runner.Start(parallel:=False)
             finished.WaitOne()
             Do While runner.Status <> Xunit.Runners.AssemblyRunnerStatus.Idle : Threading.Thread.Sleep(100) : Loop
