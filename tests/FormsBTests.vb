@@ -1,28 +1,6 @@
 ' The forms of "The missing forms" (formsB half), answered as a user would answer them.
 Public Class FormsBTests
 
-    ' Runs body while a timer answers every modal dialog that opens: answer(form) for the
-    ' program's own forms, OK for message boxes.
-    Private Shared Sub Answering(ByVal answer As Action(Of Form), ByVal body As Action)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If Not f.Modal OrElse Not f.Visible Then Continue For
-                                   If f.GetType().Assembly Is GetType(Form1).Assembly Then
-                                       answer(f)
-                                   Else
-                                       f.DialogResult = DialogResult.OK
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            body()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
-    End Sub
-
     ' An unregistered extension: the user picks "text", loadFile adds it to the text list.
     <Fact>
     Public Sub UnknownExtensionChosenAsTextJoinsTextList()

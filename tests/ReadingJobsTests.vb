@@ -2,24 +2,12 @@
 ' and bookmarks, driven through the program's own handlers as a user's keys and clicks reach them.
 Public Class ReadingJobsTests
 
-    ' Answers each modal dialog that appears while body runs: the program's forms with the next
-    ' action of answers, anything else (message boxes) with OK.
+    ' UI.Answering with the program's forms answered by the next action of answers, in turn.
     Private Shared Sub Answering(ByVal answers As Action(Of Form)(), ByVal body As Action)
-        Dim n = 0, busy As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If Not f.Modal OrElse Not f.Visible OrElse Not busy.Add(f) Then Continue For
-                                   If f.GetType().Assembly Is GetType(Form1).Assembly Then n += 1 : answers(n - 1)(f) Else f.DialogResult = DialogResult.OK
-                                   busy.Remove(f)
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            body()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
+        Dim n = 0
+        UI.Answering(Sub(f)
+                         n += 1 : answers(n - 1)(f)
+                     End Sub, body)
     End Sub
 
     Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)

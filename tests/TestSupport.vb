@@ -51,6 +51,28 @@ Public Module UI
         Return f
     End Function
 
+    ' Runs body while a timer answers each modal dialog that appears: answer(form) for the
+    ' program's own forms, OK for anything else (message boxes). Returns how many it answered.
+    Public Function Answering(ByVal answer As Action(Of Form), ByVal body As Action) As Integer
+        Dim asked = 0, busy As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If Not f.Modal OrElse Not f.Visible OrElse Not busy.Add(f) Then Continue For
+                                   asked += 1
+                                   If f.GetType().Assembly Is GetType(Form1).Assembly Then answer(f) Else f.DialogResult = DialogResult.OK
+                                   busy.Remove(f)
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            body()
+        Finally
+            t.Stop() : t.Dispose()
+        End Try
+        Return asked
+    End Function
+
     Public Sub Pump()
         For i = 1 To 5 : Application.DoEvents() : Next
     End Sub

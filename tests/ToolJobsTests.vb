@@ -1,24 +1,10 @@
 ' Search, tools and help jobs, reached from the main window as a user reaches them.
 Public Class ToolJobsTests
 
-    ' Runs body while a timer answers every modal dialog: answer(form) for the program's own
-    ' forms, OK for message boxes (counted in asked).
+    ' UI.Answering, keeping how many dialogs it answered in asked.
     Private Shared asked As Integer
     Private Shared Sub Answering(ByVal answer As Action(Of Form), ByVal body As Action)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If Not f.Modal OrElse Not f.Visible Then Continue For
-                                   asked += 1
-                                   If f.GetType().Assembly Is GetType(Form1).Assembly Then answer(f) Else f.DialogResult = DialogResult.OK
-                               Next
-                           End Sub
-        asked = 0 : t.Start()
-        Try
-            body()
-        Finally
-            t.Stop() : t.Dispose()
-        End Try
+        asked = UI.Answering(answer, body)
     End Sub
 
     Private Shared Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
