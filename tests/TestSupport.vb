@@ -1,6 +1,20 @@
 ' Runs test bodies on one STA thread, where the program's default form instances live, and starts
 ' the program once there as My.Application does, with the state a user's first run leaves behind.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: TestCollectionOrderer("DraroDor.Tests.ByName", "DraroDor.Tests")>
+<Assembly: TestCaseOrderer("DraroDor.Tests.ByName", "DraroDor.Tests")>
+
+' The tests share one program, so they run in one fixed order wherever the checkout lies (classes
+' by name, tests as written); xunit's own order follows hashes of the assembly's path.
+Public Class ByName
+    Implements ITestCollectionOrderer, Sdk.ITestCaseOrderer
+    Public Function OrderTestCollections(ByVal c As IEnumerable(Of Abstractions.ITestCollection)) As IEnumerable(Of Abstractions.ITestCollection) Implements ITestCollectionOrderer.OrderTestCollections
+        Return c.OrderBy(Function(x) x.DisplayName, StringComparer.Ordinal)
+    End Function
+    Public Function OrderTestCases(Of T As Abstractions.ITestCase)(ByVal c As IEnumerable(Of T)) As IEnumerable(Of T) Implements Sdk.ITestCaseOrderer.OrderTestCases
+        Return c.OrderBy(Function(x) CType(x.TestMethod.Method, Abstractions.IReflectionMethodInfo).MethodInfo.MetadataToken).ThenBy(Function(x) x.DisplayName, StringComparer.Ordinal)
+    End Function
+End Class
 
 Public Module UI
     Private ReadOnly work As New System.Collections.Concurrent.BlockingCollection(Of Action)

@@ -109,8 +109,6 @@ Public Class ViewJobsTests
                    f1.GetType().GetMethod("OnResizeEnd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f1, {EventArgs.Empty})
                    Assert.True(lineSize < ls) : Assert.True(onPage())
                    mainFontSize = fs : leftMarginPercentage = lm : leftMargin = lm * fs / 100 : mainFontName = fn : mainFontColor_R = cr
-                   f1.Width += 100 : UI.Pump()
-                   f1.GetType().GetMethod("OnResizeEnd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f1, {EventArgs.Empty})
                End Sub)
     End Sub
 
