@@ -48,15 +48,15 @@ Public Class Form19
         End If
 
         Dim fileNum As Integer = FreeFile()
-        FileOpen(fileNum, myFilePath, OpenMode.Input)
+        Dim sr As New IO.StreamReader(myFilePath, System.Text.Encoding.GetEncoding(932))
         Dim myText As String = ""
         ' Each line is prefixed with CrLf, so a file holding "a" and "b" becomes CrLf & "a" & CrLf
         ' & "b".
-        Do Until EOF(1)
-            myText = myText & vbCrLf & LineInput(fileNum)
+        Do Until sr.EndOfStream
+            myText = myText & vbCrLf & sr.ReadLine()
         Loop
 
-        FileClose(fileNum)
+        sr.Close()
 
 
         'テキストボックスに読み込む
@@ -113,12 +113,12 @@ Public Class Form19
         End If
 
         Dim fileNum As Integer = FreeFile()
-        FileOpen(fileNum, myFilePath, OpenMode.Input)
+        Dim sr As New IO.StreamReader(myFilePath, System.Text.Encoding.GetEncoding(932))
         Dim myText As String = ""
-        Do Until EOF(1)
-            myText = myText & vbCrLf & LineInput(fileNum)
+        Do Until sr.EndOfStream
+            myText = myText & vbCrLf & sr.ReadLine()
         Loop
-        FileClose(fileNum)
+        sr.Close()
 
 
         'テキストボックスに読み込む

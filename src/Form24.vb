@@ -60,6 +60,8 @@ Public Class Form24
             btnDownload.BackColor = SystemColors.Control
             btnFore.Enabled = False
             btnBack.Enabled = False
+            btnShinchaku.Enabled = False
+            btnBunyabetsu.Enabled = False
             Label1.Text = "青空文庫サイトに接続できませんでしいた。 青空文庫インデックスは使用できません。"
         Else
             downloadPagePath = GetAppPath() & "\$downloadpage$.htm"

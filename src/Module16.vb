@@ -2199,20 +2199,20 @@ L7:
 
             Dim fileNum As Integer
             fileNum = FreeFile()
-            FileOpen(fileNum, newTextFilePath, OpenMode.Input)
+            Dim sr As New StreamReader(newTextFilePath, System.Text.Encoding.GetEncoding(932))
 
 
             Dim bookData13 As String
             bookData13 = ""
-            Do While Not EOF(1)
+            Do While Not sr.EndOfStream
                 Dim readLine As String
-                readLine = LineInput(fileNum)
+                readLine = sr.ReadLine()
                 ' Each line is prefixed with CRLF, so the text starts with a line break: lines "a"
                 ' and "b" give "<CRLF>a<CRLF>b".
                 bookData13 = bookData13 & vbCrLf & readLine
             Loop
 
-            FileClose(fileNum)
+            sr.Close()
 
             ' テキスト代入の前に以下の記述でフォントを再セットする
             Form19.Top = 0

@@ -75,4 +75,26 @@ Public Class ArchiveUrlTests
             listener.Close()
         End Try
     End Sub
+
+    ' ファイル > 青空文庫インデックス with no connection (a proxy nobody answers): the window says the
+    ' work list could not be fetched, and 新着情報 / 分野別リスト, which need it, are greyed out.
+    <Fact>
+    Public Sub AozoraIndexWithoutConnection()
+        UI.Run(Sub()
+                   UI.StartProgram()
+                   Dim proxy = Net.WebRequest.DefaultWebProxy
+                   Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
+                   Try
+                       Assert.Equal(1, UI.Answering(Nothing, Sub() aozorabunkoIndex()))
+                   Finally
+                       Net.WebRequest.DefaultWebProxy = proxy
+                   End Try
+                   Assert.True(cForm24.Visible)
+                   Assert.Contains("使用できません", cForm24.Label1.Text)
+                   Assert.False(cForm24.btnShinchaku.Enabled) : Assert.False(cForm24.btnBunyabetsu.Enabled)
+                   cForm24.btnShinchaku.PerformClick() : cForm24.btnBunyabetsu.PerformClick()
+                   cForm24.btnEnd.PerformClick()
+                   Assert.False(cForm24.Visible) : Assert.True(UI.StartProgram().Visible)
+               End Sub)
+    End Sub
 End Class

@@ -124,13 +124,13 @@ Public Class ViewJobsTests
                    Dim f18 = DraroDor.My.MyProject.Forms.Form18
                    Assert.True(f18.Visible) : Assert.Equal("b.png", f18.Text) : Assert.Equal(2, graphicFileListSize) : Assert.Equal(1, thisNumber)
                    f18.Close()
-                   Dim txt = UI.WriteText("r.txt", "参照一" & vbCrLf & "参照二" & vbCrLf)
+                   Dim txt = UI.WriteText("r.txt", "参照のテキスト" & vbCrLf & "二行目" & vbCrLf, Text.Encoding.GetEncoding(932))
                    WhileModal(Sub(d) Accept(d, txt), Sub() fileShowText())
                    Dim f19 = DraroDor.My.MyProject.Forms.Form19
-                   Assert.True(f19.Visible) : Assert.Equal(vbCrLf & "参照一" & vbCrLf & "参照二", f19.TextBox1.Text)
+                   Assert.True(f19.Visible) : Assert.Equal(vbCrLf & "参照のテキスト" & vbCrLf & "二行目", f19.TextBox1.Text)
                    Dim size = f19.TextBox1.Font.Size
                    f19.btnUp.PerformClick()
-                   Assert.Equal(size + 1, f19.TextBox1.Font.Size)
+                   Assert.Equal(size + 1, f19.TextBox1.Font.Size) : Assert.Equal(vbCrLf & "参照のテキスト" & vbCrLf & "二行目", f19.TextBox1.Text)
                    f19.btnDown.PerformClick()
                    Assert.Equal(size, f19.TextBox1.Font.Size)
                    f19.Close() : DraroDor.My.MyProject.Forms.Form39.Close()
