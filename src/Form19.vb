@@ -47,7 +47,6 @@ Public Class Form19
             Exit Sub
         End If
 
-        Dim fileNum As Integer = FreeFile()
         Dim sr As New IO.StreamReader(myFilePath, System.Text.Encoding.GetEncoding(932))
         Dim myText As String = ""
         ' Each line is prefixed with CrLf, so a file holding "a" and "b" becomes CrLf & "a" & CrLf
@@ -112,7 +111,6 @@ Public Class Form19
             Exit Sub
         End If
 
-        Dim fileNum As Integer = FreeFile()
         Dim sr As New IO.StreamReader(myFilePath, System.Text.Encoding.GetEncoding(932))
         Dim myText As String = ""
         Do Until sr.EndOfStream

@@ -2197,8 +2197,6 @@ L7:
             End If
 
 
-            Dim fileNum As Integer
-            fileNum = FreeFile()
             Dim sr As New StreamReader(newTextFilePath, System.Text.Encoding.GetEncoding(932))
 
 
