@@ -503,6 +503,7 @@ startOne:
         g.DrawString("2007-2019", font3, mybrush, 0, 0)
         g.ResetTransform()
         font3.Dispose()
+        mybrush.Dispose()
 
         ' The form is shown before the command-line file is opened.
         Me.Show()
@@ -708,6 +709,7 @@ startOne:
                 Form40.chkFirstRightClickFlag.Checked = firstRightClickFlag
                 Dim frm40 As New Form40
                 frm40.ShowDialog()
+                frm40.Dispose()
             End If
         End If
 
