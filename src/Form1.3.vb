@@ -360,8 +360,8 @@ Partial Public Class Form1
         TrackBar1.Visible = True
         ' The page number is one-based. For example, startLine 45 with lineSize 20 gives Int(2.25)
         ' + 1 = 3.
-        Form6.NumericUpDown1.Value = Int(startLine / lineSize) + 1
         Dim cform6 As New Form6
+        cform6.NumericUpDown1.Value = Int(startLine / lineSize) + 1
         cform6.ShowDialog()
 
     End Sub
@@ -380,8 +380,8 @@ Partial Public Class Form1
 
         TrackBar1.Visible = True
         ' orgLineNum is shown one-based in the dialog.
-        Form7.NumericUpDown1.Value = line(startLine).orgLineNum + 1
         Dim cform7 As New Form7
+        cform7.NumericUpDown1.Value = line(startLine).orgLineNum + 1
         cform7.ShowDialog()
 
     End Sub
