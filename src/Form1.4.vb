@@ -72,6 +72,7 @@ Partial Public Class Form1
         If e.Button = MouseButtons.Right Then
             Dim settingDialog As New Form30
             settingDialog.ShowDialog()
+            settingDialog.Dispose()
         Else
             My.Forms.Form17.Close()
             My.Forms.Form37.Close()
@@ -386,6 +387,7 @@ Partial Public Class Form1
                 continueMode = 2
                 continueForm.ShowDialog()
             Loop
+            continueForm.Dispose()
             menuOK = 0
             PictureBox1.Focus()
         End If
@@ -689,8 +691,9 @@ Partial Public Class Form1
         End If
 
         Dim clientArea As Size = ClientSize
-        If XXtm1 >= 0 And XXtm1 <= clientArea.Width Then
-            If YYtm1 >= 0 And YYtm1 <= clientArea.Height Then
+        Dim clientPos As Point = PointToClient(Cursor.Position)
+        If clientPos.X >= 0 And clientPos.X <= clientArea.Width Then
+            If clientPos.Y >= 0 And clientPos.Y <= clientArea.Height Then
                 ' The cursor counts as idle when its position is the same as on the previous tick.
                 ' The previous position is stored only after changeMouseCursor has used the flag.
                 If XXtm2 = XXtm1 And YYtm2 = YYtm1 Then
