@@ -204,6 +204,7 @@ Partial Class Form2
             If xchkPREflag <> xchkPREflag_last Or _
                 NoJoinCharacters <> NoJoinCharacters_last Then
                 xchkPREflag_last = xchkPREflag
+                NoJoinCharacters_last = NoJoinCharacters
                 fileReOpen()
             Else
                 If currentFilePath <> "" Then
