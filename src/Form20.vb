@@ -210,7 +210,7 @@ Public Class Form20
     End Sub
 
 
-    Private Sub optJPG_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optJPG.Click
+    Private Sub optJPG_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optJPG.Click, optBMP.Click, optGIF.Click, optPNG.Click
         If optJPG.Checked Then
             grpQuality.Enabled = True
         Else
@@ -363,6 +363,7 @@ Public Class Form20
                 ' starting at page 1 it comes after index 10, which is 11 pages. Later pauses
                 ' follow every pageStep pages.
                 nextStopPage = saveStartPage - 1 + 10
+                Dim lastSavedPage As Integer = saveStartPage - 1
                 ' saveThisPage is a 0-based page index.
                 For saveThisPage = saveStartPage - 1 To saveEndPage - 1
                     If saveThisPage < 0 Then
@@ -399,7 +400,8 @@ Public Class Form20
                         Exit For
                     End If
 
-                    If saveThisPage = nextStopPage And saveThisPage < saveEndPage Then
+                    lastSavedPage = saveThisPage
+                    If saveThisPage = nextStopPage And saveThisPage < saveEndPage - 1 Then
                         Dim f As New Form21
                         f.ShowDialog()
                         ' A pageStep of 0 after the pause dialog stops the run. continueFlag is
@@ -415,13 +417,16 @@ Public Class Form20
 
                 ' After a full loop the VB counter has gone one past saveEndPage - 1, which makes
                 ' it saveEndPage. After Exit For it holds the index where the run stopped. The end
-                ' number shown here comes from that counter.
+                ' number shown here comes from the last index saved, in the numbering of the mode.
                 If continueFlag = True Then
                     Dim endPageNumberString2 As String
+                    If Not (leftOrRight Or autoLeftOrRight And hanreiExist) Then
+                        lastSavedPage = lastSavedPage + 1
+                    End If
                     If Int(lastLine / lineSize) + 1 >= 1000 Then
-                        endPageNumberString2 = Microsoft.VisualBasic.Right(("000" & (saveThisPage.ToString)), 4)
+                        endPageNumberString2 = Microsoft.VisualBasic.Right(("000" & (lastSavedPage.ToString)), 4)
                     Else
-                        endPageNumberString2 = Microsoft.VisualBasic.Right(("00" & (saveThisPage.ToString)), 3)
+                        endPageNumberString2 = Microsoft.VisualBasic.Right(("00" & (lastSavedPage.ToString)), 3)
                     End If
                     MessageBox.Show(saveName + startPageNumberString & "." & saveType.ToLower & " ～ " & saveName + endPageNumberString2 & "." & saveType.ToLower & "　" & vbCrLf & "を保存しました", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
