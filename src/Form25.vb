@@ -36,6 +36,7 @@ Public Class Form25
     ''' </summary>
     Public maxUrlIndex As String
     Private previousUrl As String
+    Private openedPageUrl As String = ""
     ''''''URLダウンロード用
     Public downloadFile As String
     Public htmlType As Integer
@@ -136,9 +137,9 @@ Public Class Form25
             Exit Sub
         End If
         Try
-            Dim WC As New System.Net.WebClient()
-            WC.DownloadFile(thisUrl, OpenUrlPath)
-            WC.Dispose()
+            Using WC As New System.Net.WebClient()
+                WC.DownloadFile(thisUrl, OpenUrlPath)
+            End Using
             realDownloadFileName = thisUrl
         Catch
             MessageBox.Show("指定されたURLを開けませんでした　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -177,6 +178,7 @@ Public Class Form25
         setComboBoxList(thisUrl)
         ComboBox1.Text = thisUrl
         OpenPageUrl = thisUrl
+        openedPageUrl = thisUrl
         '--- ボタンメッセージ設定----
         setMessage_buttons()
         btnSave.Focus()
@@ -230,11 +232,13 @@ Public Class Form25
             End If
             '''''''''' 本文表示 ####
             '''''''''' IE8対策 ''''''''
-            WebBrowser1.ScriptErrorsSuppressed = True
-            UrlMkSetSessionOption(URLMON_OPTION_USERAGENT, USERAGENT, USERAGENT.Length, 0)
-            WebBrowser1.Navigate(New Uri(ComboBox1.Text))
-            WebBrowser1.ScriptErrorsSuppressed = True
-            thisUrl = ComboBox1.Text
+            If ComboBox1.Items.Count > 0 Then
+                WebBrowser1.ScriptErrorsSuppressed = True
+                UrlMkSetSessionOption(URLMON_OPTION_USERAGENT, USERAGENT, USERAGENT.Length, 0)
+                WebBrowser1.Navigate(New Uri(ComboBox1.Text))
+                WebBrowser1.ScriptErrorsSuppressed = True
+                thisUrl = ComboBox1.Text
+            End If
             setMessage_buttons()
         End If
     End Sub
@@ -252,9 +256,9 @@ Public Class Form25
         Form27.Close()
         Try
             ''''''' テキストファイルで保存 ''''''
-            Dim WC As New System.Net.WebClient()
-            WC.DownloadFile(thisUrl, OpenUrlPath)
-            WC.Dispose()
+            Using WC As New System.Net.WebClient()
+                WC.DownloadFile(openedPageUrl, OpenUrlPath)
+            End Using
             Dim fs As New System.IO.FileStream(OpenUrlPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             ' The array upper bound is Length - 1, so an empty download gives an empty array.
             Dim data(fs.Length - 1) As Byte
@@ -295,13 +299,13 @@ Public Class Form25
         ' The box text moves to the front and the other entries keep their order. The list is
         ' capped at urlCountLimit, e.g. a limit of 100 keeps the front entry plus 99 others.
         For loopCount = 0 To (listCount - 1)
-            If (ComboBox1.GetItemText(ComboBox1.Items(loopCount))) <> ComboBox1.Text Then
+            If (ComboBox1.GetItemText(ComboBox1.Items(loopCount))) <> openedPageUrl Then
                 urlText(counter) = ComboBox1.GetItemText(ComboBox1.Items(loopCount))
                 counter += 1
             End If
         Next
         ComboBox1.Items.Clear()
-        ComboBox1.Items.Add(ComboBox1.Text)
+        ComboBox1.Items.Add(openedPageUrl)
         If counter > (urlCountLimit - 1) Then counter = urlCountLimit - 1
         For loopCount = 0 To counter - 1
             ComboBox1.Items.Add(urlText(loopCount))
@@ -322,7 +326,7 @@ Public Class Form25
         ' extension replaced, e.g. ".../index.html" gives "index.txt".
         If urlFileName = ".txt" Then
             '-------- タイトル文字列が取れない場合のファイル名は "url+拡張子" -------
-            urlFileName = System.IO.Path.GetFileName(ComboBox1.Text)
+            urlFileName = System.IO.Path.GetFileName(openedPageUrl)
             urlFileName = Microsoft.VisualBasic.Left(urlFileName, Len(urlFileName) - Len(System.IO.Path.GetExtension(urlFileName))) & ".txt"
         End If
         '--- To Zen  ----
@@ -515,13 +519,15 @@ Public Class Form25
         End If
         ''''''''''''''''''''''''''''''''''''
         '''''''''' IE8対策 ''''''''''
+        Dim clickUri As Uri = Nothing
+        If Not Uri.TryCreate(ComboBox1.Text, UriKind.Absolute, clickUri) Then Exit Sub
         thisUrl = ComboBox1.Text
         WebBrowser1.ScriptErrorsSuppressed = True
         UrlMkSetSessionOption(URLMON_OPTION_USERAGENT, USERAGENT, USERAGENT.Length, 0)
-        WebBrowser1.Navigate(New Uri(ComboBox1.Text))
+        WebBrowser1.Navigate(clickUri)
         WebBrowser1.ScriptErrorsSuppressed = True
         '''''''''''''''''''''''''''''''''''''''
-        If ComboBox1.Items(0) <> thisUrl Then setComboBoxList(thisUrl)
+        If ComboBox1.Items.Count = 0 OrElse ComboBox1.Items(0) <> thisUrl Then setComboBoxList(thisUrl)
         ComboBox1.Text = thisUrl
         setMessage_buttons()
 
@@ -703,7 +709,8 @@ Public Class Form25
     End Sub
 
     Sub setComboBoxText_Jump_Open()
-        If ComboBox1.Text <> "" And ComboBox1.Text <> "http://" Then
+        Dim boxUri As Uri = Nothing
+        If ComboBox1.Text <> "" And ComboBox1.Text <> "http://" And Uri.TryCreate(ComboBox1.Text, UriKind.Absolute, boxUri) Then
             thisUrl = ComboBox1.Text
             ComboBox1.Text = thisUrl
             WebBrowser1.ScriptErrorsSuppressed = True
