@@ -36,7 +36,7 @@ Public Class Form3
         ' The archive menu item is disabled while archiveSelect runs, and its earlier state is
         ' handed over so the call can decide how to restore it.
         Form1.書庫内ファイルAToolStripMenuItem.Enabled = False
-        If InStr(".lzh .zip .rar", System.IO.Path.GetExtension(openFilePath).ToLower) Then
+        If System.IO.Path.GetExtension(openFilePath) <> "" AndAlso InStr(".lzh .zip .rar", System.IO.Path.GetExtension(openFilePath).ToLower) Then
             fileNewOpenReturnMode = archiveSelect(openFilePath, pastMenuEnabled)
             ' A result of 1 means a file inside the archive was chosen, and that inner path is
             ' loaded instead. Any other result abandons the open.
@@ -176,16 +176,18 @@ Public Class Form3
                 history(i).filePath = ""
                 history(i).orgStartLineNum = 0
                 history(i).startCharactorPos = 1
+                history(i).shioriCharactorPos0 = -1
                 history(i).shioriCharactorPos1 = -1
-                history(i).shioriCharactorPos1 = -1
-                history(i).shioriCharactorPos1 = -1
+                history(i).shioriCharactorPos2 = -1
+                history(i).shioriCharactorPos3 = -1
                 history(i).fileInArchive = ""
                 historyBackup(i).filePath = ""
                 historyBackup(i).orgStartLineNum = 0
                 historyBackup(i).startCharactorPos = 1
+                historyBackup(i).shioriCharactorPos0 = -1
                 historyBackup(i).shioriCharactorPos1 = -1
-                historyBackup(i).shioriCharactorPos1 = -1
-                historyBackup(i).shioriCharactorPos1 = -1
+                historyBackup(i).shioriCharactorPos2 = -1
+                historyBackup(i).shioriCharactorPos3 = -1
                 historyBackup(i).fileInArchive = ""
             Next
             historyCounter = 0
@@ -280,7 +282,7 @@ Public Class Form3
             If history(j).filePath = ComboBox1.Text Then Exit For
         Next
 
-        If Not j > historyMax - 1 Then
+        If Not j > historyCounter - 1 Then
             ' Later entries shift down one slot, and the freed last slot is reset to an empty
             ' entry.
             For i = j To historyMax - 2
@@ -453,6 +455,7 @@ Public Class Form3
         For j = 0 To historyMax - 1
             If history(j).filePath = comVar Then Exit For
         Next
+        If j > historyMax - 1 Then Exit Sub
 
         If Not Strings.Left(comVar, 1) = selectedMark Then
 
