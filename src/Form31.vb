@@ -262,6 +262,7 @@ moji_loop31:
             'テキストファイル入力中
             If xchkPREflag <> xchkPREflag_last Or NoJoinCharacters <> NoJoinCharacters_last Then
                 xchkPREflag_last = xchkPREflag
+                NoJoinCharacters_last = NoJoinCharacters
                 ' A change to the join flag or the no-join characters goes through fileReOpen
                 ' instead of the save, read and restore sequence.
                 fileReOpen()
