@@ -29,7 +29,7 @@ Public Class Form35
     Private Sub btnSetHome3_Click(sender As Object, e As EventArgs) Handles btnSetHome3.Click
         homePageUrl3 = thisUrl
         If homePageUrl3 = "" Then
-            lblHome2.Text = "http://"
+            lblHome3.Text = "http://"
         Else
             lblHome3.Text = homePageUrl3
             btnClearHome3.Enabled = True
