@@ -187,6 +187,11 @@ Public Class Form37
             If i >= archiveFileCount - 1 Then
                 btnArchiveNext.ForeColor = Color.DarkGray
             End If
+            If i + 1 > archiveFileCount Then
+                btnArchiveBack.Enabled = False
+                btnArchiveSelect.Enabled = False
+                btnArchiveNext.Enabled = False
+            End If
         End If
 
         If archiveFileCount = 0 Then
@@ -198,7 +203,11 @@ Public Class Form37
                 Label2.Text = "同じ書庫内ののファイル数が多過ぎます "
             Else
                 ' When the group is disabled, i is 0, so a one-file archive shows "1/1".
-                Label2.Text = "同じ書庫内の 続きのファイル        " + (i + 1).ToString + "/" + archiveFileCount.ToString + " "
+                If i + 1 > archiveFileCount Then
+                    Label2.Text = "同じ書庫内の 続きのファイル        ?? /" + archiveFileCount.ToString + " "
+                Else
+                    Label2.Text = "同じ書庫内の 続きのファイル        " + (i + 1).ToString + "/" + archiveFileCount.ToString + " "
+                End If
             End If
         End If
 
