@@ -127,7 +127,7 @@ next511:
                         searchNum = 0
                         ' Only positions within line i can start a match, so each hit is reported
                         ' once, on the line where it begins.
-                        For j = 1 To Len(selectVeiwerLineString(i))
+                        For j = 1 To Len(Replace(selectVeiwerLineString(i), vbTab, ""))
                             If searchString = Mid(vv, j, Len(searchString)) Then
                                 Dim tmpPosition As Integer = viewYYPosition(i, j)
                                 ' Half the byte count of the data before the match, e.g. 6 bytes
@@ -210,7 +210,7 @@ next511:
 
                 Case 3 'れいとち
 
-                    If startLine = 0 Then
+                    If startLine <= 0 Then
                         Form17.Show()
                         Form17.Label1.Text = nullLineNumber & " 個以上連続する〈空行〉が見つかりません　"
                         previousErrorMessage = Form17.Label1.Text
@@ -419,14 +419,14 @@ next511:
         Dim i, k As Integer
         ' Saved because ComboBox1.Text is replaced by search(0) before searchBackup is scanned.
         Dim cbuff As String = ComboBox1.Text
-        For i = 0 To searchMax - 1
+        For i = 0 To searchCounter - 1
             If search(i) = ComboBox1.Text Then
                 Exit For
             End If
         Next i
-        ' With no match, i leaves the loop as searchMax and nothing is removed. The count drops
+        ' With no match, i leaves the loop as searchCounter and nothing is removed. The count drops
         ' only when search held the text.
-        If i <= searchMax - 1 Then
+        If i <= searchCounter - 1 Then
             ' Later entries move up one and the last slot is blanked.
             For k = i To searchMax - 2
                 search(k) = search(k + 1)
