@@ -167,9 +167,12 @@ Partial Public Class Form4
     '************************************************************************
     Private Sub ComboBox1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles ComboBox1.MouseDown
         searchType = 1
-        ' Setting Checked from code does not raise Click, so rbnWordMode_Click and its button
-        ' setup do not run here.
-        rbnWordMode.Checked = True
+        ' Setting Checked from code does not raise Click, so rbnWordMode_Click is called here to
+        ' run its button setup.
+        If rbnWordMode.Checked = False Then
+            rbnWordMode.Checked = True
+            rbnWordMode_Click(rbnWordMode, EventArgs.Empty)
+        End If
     End Sub
 
     '************************************************************************
@@ -333,6 +336,10 @@ Partial Public Class Form4
                 startLine = aftr
                 GoTo WritePage
             End If
+        Next
+        ' No display line carries the number: the next one that is shown, or the last line.
+        For aftr = 0 To lastLine - 1
+            If line(aftr).orgLineNum > moveNum Then Exit For
         Next
         moveNum = line(aftr).orgLineNum
 
