@@ -214,7 +214,7 @@ SKIP5:
                         searchNum = 0
                         ' Only start positions within line i's length are tried, so a match is
                         ' found at the line where it begins.
-                        For k = 1 To Len(selectVeiwerLineString(i))
+                        For k = 1 To Len(Replace(selectVeiwerLineString(i), vbTab, ""))
                             If searchString = Mid(s, k, Len(searchString)) Then
                                 searchPosition(searchNum) = fCountStringBytes(Strings.Left(line(i).dataStr, viewYYPosition(i, k))) / 2
                                 '88/1/27
@@ -311,7 +311,7 @@ SKIP5:
                 ' Starts on the next line and first steps past any blank run already there, so the
                 ' current run is not found again. Lines of only spaces count as blank because of
                 ' Trim.
-                skip = startLine + 1
+                skip = Math.Max(startLine + 1, 0)
                 If skip > lastLine Then
                     Form17.Show()
                     Form17.Label1.Text = nullLineNumber & " 個以上連続する〈空行〉が見つかりません　"
