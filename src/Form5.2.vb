@@ -363,7 +363,7 @@ Partial Public Class Form5
         ' Combo entries carry a two-character prefix, so Mid(i, 3) strips it before comparing.
         ' Picking the same name again exits unless mainFontNameClicked is set, and the flag is
         ' reset on every path that continues.
-        If previousMainFontName = Mid(i, 3) And mainFontNameClicked = False Then
+        If mainFontName = Mid(i, 3) And mainFontNameClicked = False Then
             Exit Sub
         Else
             mainFontNameClicked = False
