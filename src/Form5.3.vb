@@ -26,7 +26,7 @@ Partial Public Class Form5
         ' Combo entries carry a two-character prefix ("* " or two spaces), so Mid(...,3) strips it
         ' before comparing with the stored name. A set boldFontNameClicked forces processing even
         ' when the name is unchanged.
-        If previousBoldFontName = Mid(wCurrentBoldFontName, 3) And boldFontNameClicked = False Then Exit Sub 'フォント名に変更が無い場合は、処理をスキップする
+        If boldFontName = Mid(wCurrentBoldFontName, 3) And boldFontNameClicked = False Then Exit Sub 'フォント名に変更が無い場合は、処理をスキップする
 
         boldFontNameClicked = False
 
@@ -94,7 +94,7 @@ Partial Public Class Form5
 
         wCurrentRubyFontName = cmbRubyFontName.Text
 
-        If previousRubyFontName = Mid(wCurrentRubyFontName, 3) And rubyFontNameClicked = False Then Exit Sub 'フォント名に変更が無い場合は、処理をスキップする
+        If rubyFontName = Mid(wCurrentRubyFontName, 3) And rubyFontNameClicked = False Then Exit Sub 'フォント名に変更が無い場合は、処理をスキップする
 
         rubyFontNameClicked = False
 
@@ -250,6 +250,7 @@ Partial Public Class Form5
         ' The dialog opens on the current wallpaper file.
         OpenFileDialog1.FileName = wallPaperPath
         OpenFileDialog1.Title = "背景壁紙の選択"
+        Dim newImage As System.Drawing.Image = Nothing
 
         '[開く]ダイアローグボックスを表示する
         Dim buf As DialogResult = OpenFileDialog1.ShowDialog()
@@ -267,11 +268,17 @@ Partial Public Class Form5
                 MessageBox.Show("指定されたファイルがありません" & ChrW(12288), "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             Else
-                wallPaperPath = filePath
-                lblWallPaper.Text = "[" + Path.GetFileName(wallPaperPath) + "]"
-                cForm5.pnlWallPaperPicture.Visible = True
-                cForm5.pnlWallPaperPicture.BackgroundImage = System.Drawing.Bitmap.FromFile(wallPaperPath)
-                wWritePage(startLine)
+                Try
+                    newImage = loadUnlockedImage(filePath)
+                Catch
+                End Try
+                If newImage IsNot Nothing Then
+                    wallPaperPath = filePath
+                    lblWallPaper.Text = "[" + Path.GetFileName(wallPaperPath) + "]"
+                    cForm5.pnlWallPaperPicture.Visible = True
+                    setPanelImage(cForm5.pnlWallPaperPicture, newImage)
+                    wWritePage(startLine)
+                End If
 
             End If
 
@@ -284,7 +291,7 @@ Partial Public Class Form5
                 lblWallPaper.Text = "[" + Path.GetFileName(wallPaperPath) + "]"
                 Try
                     cForm5.pnlWallPaperPicture.Visible = True
-                    cForm5.pnlWallPaperPicture.BackgroundImage = System.Drawing.Bitmap.FromFile(wallPaperPath)
+                    If newImage Is Nothing Then setPanelImage(cForm5.pnlWallPaperPicture, loadUnlockedImage(wallPaperPath))
                 Catch
                     cForm5.pnlWallPaperPicture.Visible = False
                 End Try
@@ -887,9 +894,10 @@ Partial Public Class Form5
 
         OpenFileDialog1.Filter = "画像ファイル(*.jpg *.png *.bmp)|*.jpg;*.png;*.bmp;*.gif"
         OpenFileDialog1.InitialDirectory = GetAppPath()
-        ' The dialog opens on the inner wallpaper's path, not outerWallPaperPath.
-        OpenFileDialog1.FileName = wallPaperPath
+        ' The dialog opens on the current outer wallpaper file.
+        OpenFileDialog1.FileName = outerWallPaperPath
         OpenFileDialog1.Title = "域外壁紙の選択"
+        Dim newImage As System.Drawing.Image = Nothing
 
         '[開く]ダイアローグボックスを表示する
         Dim buf As DialogResult = OpenFileDialog1.ShowDialog()
@@ -907,10 +915,16 @@ Partial Public Class Form5
                 MessageBox.Show("指定されたファイルがありません" & ChrW(12288), "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             Else
-                outerWallPaperPath = filePath
-                cForm5.pnlOuterWallPaperPicture.Visible = True
-                cForm5.pnlOuterWallPaperPicture.BackgroundImage = System.Drawing.Bitmap.FromFile(outerWallPaperPath)
-                wWritePage(startLine)
+                Try
+                    newImage = loadUnlockedImage(filePath)
+                Catch
+                End Try
+                If newImage IsNot Nothing Then
+                    outerWallPaperPath = filePath
+                    cForm5.pnlOuterWallPaperPicture.Visible = True
+                    setPanelImage(cForm5.pnlOuterWallPaperPicture, newImage)
+                    wWritePage(startLine)
+                End If
 
             End If
 
@@ -920,7 +934,7 @@ Partial Public Class Form5
                 lblOuterWallPaper.Text = "[" + Path.GetFileName(outerWallPaperPath) + "]"
                 Try
                     cForm5.pnlOuterWallPaperPicture.Visible = True
-                    cForm5.pnlOuterWallPaperPicture.BackgroundImage = System.Drawing.Bitmap.FromFile(outerWallPaperPath)
+                    If newImage Is Nothing Then setPanelImage(cForm5.pnlOuterWallPaperPicture, loadUnlockedImage(outerWallPaperPath))
                 Catch
                     cForm5.pnlOuterWallPaperPicture.Visible = False
                 End Try
@@ -930,6 +944,18 @@ Partial Public Class Form5
             End If
         End If
 
+    End Sub
+
+    Private Shared Function loadUnlockedImage(ByVal imagePath As String) As System.Drawing.Image
+        Using img As System.Drawing.Image = System.Drawing.Image.FromFile(imagePath)
+            Return New System.Drawing.Bitmap(img)
+        End Using
+    End Function
+
+    Private Shared Sub setPanelImage(ByVal pnl As System.Windows.Forms.Control, ByVal img As System.Drawing.Image)
+        Dim oldImage As System.Drawing.Image = pnl.BackgroundImage
+        pnl.BackgroundImage = img
+        If oldImage IsNot Nothing AndAlso oldImage IsNot img Then oldImage.Dispose()
     End Sub
 
 End Class
