@@ -207,6 +207,8 @@ Partial Public Class Form5
             End If
         Next fontFam3
 
+        installedFonts.Dispose()
+
     End Sub
 
     Private Sub cmbMainFontName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbMainFontName.Click
