@@ -74,7 +74,7 @@ Public Class Form8
 
             ' 最後のバイトまで読み込む
             aLine = ""
-            Do Until EOF(1)
+            Do Until EOF(fileHandle)
                 ' LineInput drops the line ending, so CRLF is added back after every line, the
                 ' last one included. An empty file leaves the box empty.
                 aLine = aLine + LineInput(fileHandle) & vbCrLf
@@ -172,7 +172,7 @@ Public Class Form8
 
             ' 最後のバイトまで読み込む
             aLine = ""
-            Do Until EOF(1)
+            Do Until EOF(fileHandle)
                 aLine = aLine + LineInput(fileHandle) & vbCrLf
             Loop
             FileClose(fileHandle)
@@ -255,7 +255,7 @@ Public Class Form8
 
             ' 最後のバイトまで読み込む
             aLine = ""
-            Do Until EOF(1)
+            Do Until EOF(fileHandle)
                 aLine = aLine + LineInput(fileHandle) & vbCrLf
             Loop
             FileClose(fileHandle)
