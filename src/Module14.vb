@@ -46,6 +46,11 @@ Module Module14
             Dim wStr As String
             Dim wIP2 As Integer
             wIP2 = InStr(wIP, orgString, "］")
+            If wIP2 = 0 Then
+                wrtString = wrtString & orgString
+                stringGaijiReplace = wrtString
+                Exit Function
+            End If
 
             Dim wIP3 As Integer
             ' If another ［＃ opens before this ］, the text up to it is copied unchanged and the
