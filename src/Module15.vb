@@ -134,7 +134,7 @@ Module Module15_行分割前処理
 
         If chiisaimojiKakkoFlag = True Then
             ' One check covers both the 小さい and 小さな spellings.
-            If InStr(buff, "［＃小さ") <> 0 Then
+            If InStr(buff, "小さ") <> 0 Then
                 buff = Replace(buff, "［＃１段階小さい文字］", chiisaimojiKakkoL)
                 buff = Replace(buff, "［＃２段階小さい文字］", chiisaimojiKakkoL)
                 buff = Replace(buff, "［＃３段階小さい文字］", chiisaimojiKakkoL)
