@@ -626,7 +626,7 @@ L0:
                 Form1.書庫内ファイルAToolStripMenuItem.Enabled = False
                 ' 拡張子が書庫ファイルならば、書庫内のファイルを選択する。
                 Dim extension As String
-                If InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
+                If Path.GetExtension(newFilePath) <> "" AndAlso InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
                     ' 書庫内ファイル選択
                     fileNewOpenReturnMode = archiveSelect(newFilePath, archiveMenuEnabled)
                     If fileNewOpenReturnMode <> 1 Then
@@ -724,13 +724,13 @@ L0:
         Dim oldNewOpenFilePath As String
         oldNewOpenFilePath = newOpenFilePath
 
-        ' The backup holds indices 0 to 500. It is only taken and restored when more than one
+        ' The backup holds indices 0 to 500. It is only taken and restored when at least one
         ' entry exists.
         Dim bkupArchiveFileList(500) As String
         Dim bkupArchiveFileCount As Integer
         Dim i As Integer
         bkupArchiveFileCount = archiveFileCount
-        If archiveFileCount > 1 Then
+        If archiveFileCount >= 1 Then
             For i = 0 To archiveFileCount - 1
                 bkupArchiveFileList(i) = archiveFileList(i)
             Next
@@ -750,7 +750,7 @@ L0:
             newOpenFilePath = oldNewOpenFilePath
             makeFolderFileList(newOpenFilePath)
             archiveFileCount = bkupArchiveFileCount
-            If archiveFileCount > 1 Then
+            If archiveFileCount >= 1 Then
                 For i = 0 To archiveFileCount - 1
                     archiveFileList(i) = bkupArchiveFileList(i)
                 Next
@@ -839,7 +839,7 @@ L0:
                     newArchiveMode = 0
                     Form1.書庫内ファイルAToolStripMenuItem.Enabled = False
                     ' 拡張子が書庫ファイルならば、書庫内のファイルを選択する。
-                    If InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
+                    If Path.GetExtension(newFilePath) <> "" AndAlso InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
                         ' 書庫内ファイル選択
 
                         fileNewOpenReturnMode = archiveSelect(newFilePath, archiveMenuEnabled)
@@ -870,7 +870,7 @@ L0:
                 newArchiveMode = 0
                 Form1.書庫内ファイルAToolStripMenuItem.Enabled = False
                 ' 拡張子が書庫ファイルならば、書庫内のファイルを選択する。
-                If InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
+                If Path.GetExtension(newFilePath) <> "" AndAlso InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
                     ' 書庫内ファイル選択
                     fileNewOpenReturnMode = archiveSelect(newFilePath, archiveMenuEnabled)
                     If fileNewOpenReturnMode <> 1 Then
@@ -885,11 +885,12 @@ L0:
             End If
             previousCommand = currentCommand
             currentCommand = "newopen"
-            ' On failure, the previous command is restored and the filter reset, and
-            ' fileNewOpenReturnMode is not changed here.
+            ' On failure, the previous command is restored, the filter reset, and
+            ' fileNewOpenReturnMode set to 0.
             If loadFile(newFilePath) = 0 Then
                 currentCommand = previousCommand
                 fileSelectFilterType = 1
+                fileNewOpenReturnMode = 0
                 Exit Sub
             End If
             fileSelectFilterType = 1
@@ -1030,7 +1031,7 @@ L0:
                 okExt = ".zip .lzh .rar"
                 ' Archives inside the archive and files with unregistered extensions are refused
                 ' before loading.
-                If InStr(okExt, Path.GetExtension(selectedFilePath).ToLower()) <> 0 Then
+                If Path.GetExtension(selectedFilePath) <> "" AndAlso InStr(okExt, Path.GetExtension(selectedFilePath).ToLower()) <> 0 Then
                     MessageBox.Show("書庫ファイル内の書庫ファイルは読み込めません　" & vbCrLf & vbCrLf &
                             "あらかじめ解凍して読み直してください", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     fileSelectFilterType = 1
@@ -1163,7 +1164,7 @@ LL:
             Form1.書庫内ファイルAToolStripMenuItem.Enabled = False
 
             ' 拡張子が書庫ファイルならば、書庫内のファイルを選択する。
-            If InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
+            If Path.GetExtension(newFilePath) <> "" AndAlso InStr(".lzh .zip .rar", Path.GetExtension(newFilePath).ToLower()) <> 0 Then
                 ' 書庫内ファイル選択
                 newArchiveMode = 1
                 Form1.書庫内ファイルAToolStripMenuItem.Enabled = True
@@ -1788,7 +1789,7 @@ LL:
 
         Dim compressExtension As String
         compressExtension = ".zip .lzh .rar"
-        If InStr(compressExtension, extension) <> 0 Then
+        If extension <> "" AndAlso InStr(compressExtension, extension) <> 0 Then
             MessageBox.Show("書庫ファイル内の書庫ファイルは読み込めません　" & vbCrLf & vbCrLf &
                             "あらかじめ解凍して読み直してください", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Error)
             GoTo L7
@@ -1902,7 +1903,7 @@ LL:
         Form1.Cursor = Cursors.WaitCursor
 
         '                         HTMLファイルの場合の処理
-        If InStr(htmlExtension, extension) <> 0 Then
+        If extension <> "" AndAlso InStr(htmlExtension, extension) <> 0 Then
             ' HTML is converted into a temporary text file beside the source, and that file is
             ' what gets read. originalFilePath keeps the source, and HTMLTempFilePath lets the
             ' next load delete the temporary file.
@@ -1939,10 +1940,10 @@ LL:
         End If
 
 
-        If InStr(htmlExtension, extension) <> 0 Then
+        If extension <> "" AndAlso InStr(htmlExtension, extension) <> 0 Then
             currentFilePath = originalFilePath
         End If
-        If InStr(htmlExtension, extension) <> 0 Then
+        If extension <> "" AndAlso InStr(htmlExtension, extension) <> 0 Then
             currentFilePath = tempFilePath
         End If
 
@@ -2082,7 +2083,7 @@ L0:
         Else
             Form1.OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(lastGraphicFilePath)
         End If
-        Form1.OpenFileDialog1.Filter = "画像ファイル(*.jpg;*.png;*.gif;*.bmp)|*.jpg;*.png;*.gif;*.bmp|すべてのファイル(*.*)|*.*"""
+        Form1.OpenFileDialog1.Filter = "画像ファイル(*.jpg;*.png;*.gif;*.bmp)|*.jpg;*.png;*.gif;*.bmp|すべてのファイル(*.*)|*.*"
 
         newResult = Form1.OpenFileDialog1.ShowDialog()
 
@@ -2182,7 +2183,7 @@ L7:
             Form1.OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(lastTextFilePath)
         End If
 
-        Form1.OpenFileDialog1.Filter = "テキストファイル(*.txt)|*.txt|すべてのファイル(*.*)|*.*"""
+        Form1.OpenFileDialog1.Filter = "テキストファイル(*.txt)|*.txt|すべてのファイル(*.*)|*.*"
         newResult = Form1.OpenFileDialog1.ShowDialog()
 
         If newResult = System.Windows.Forms.DialogResult.OK Then
