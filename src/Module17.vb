@@ -14,14 +14,20 @@ Module Module17
         Form1.PictureBox7.BackColor = Color.FromArgb(255, backColor_R, backColor_G, backColor_B)
         ' The old image is cleared first, so a missing wallpaper leaves the plain background
         ' colour rather than the previous picture.
+        Dim oldWallImage1 As Image = Form1.PictureBox1.BackgroundImage
+        Dim oldWallImage7 As Image = Form1.PictureBox7.BackgroundImage
         Form1.PictureBox1.BackgroundImage = Nothing
         Form1.PictureBox7.BackgroundImage = Nothing
+        If oldWallImage1 IsNot Nothing Then oldWallImage1.Dispose()
+        If oldWallImage7 IsNot Nothing AndAlso oldWallImage7 IsNot oldWallImage1 Then oldWallImage7.Dispose()
+        Dim wallPaperNotice As Boolean = False
         If showWallPaper = True Then
             ' Only a result of 1 from Exists loads the image. Any other result goes to the notice
             ' text.
             If Exists(wallPaperPath) = 1 Then
-                Form1.PictureBox1.BackgroundImage = Image.FromFile(wallPaperPath)
-                Form1.PictureBox7.BackgroundImage = Image.FromFile(wallPaperPath)
+                Dim wallImage As Image = Image.FromFile(wallPaperPath)
+                Form1.PictureBox1.BackgroundImage = wallImage
+                Form1.PictureBox7.BackgroundImage = wallImage
             Else
                 If wallPaperPath = "" Then
                     Form17.Label1.Text = "背景壁紙ファイルが未設定です" & "　"
@@ -34,6 +40,7 @@ Module Module17
                     previousErrorMessage = Form17.Label1.Text
                     Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
                 End If
+                wallPaperNotice = True
             End If
         End If
 
@@ -55,12 +62,17 @@ Module Module17
         Else
             Form1.PictureBox8.BackColor = Color.FromArgb(255, outerColor_R, outerColor_G, outerColor_B)
             Form1.PictureBox9.BackColor = Color.FromArgb(255, outerColor_R, outerColor_G, outerColor_B)
+            Dim oldOuterImage8 As Image = Form1.PictureBox8.BackgroundImage
+            Dim oldOuterImage9 As Image = Form1.PictureBox9.BackgroundImage
             Form1.PictureBox8.BackgroundImage = Nothing
             Form1.PictureBox9.BackgroundImage = Nothing
+            If oldOuterImage8 IsNot Nothing Then oldOuterImage8.Dispose()
+            If oldOuterImage9 IsNot Nothing AndAlso oldOuterImage9 IsNot oldOuterImage8 Then oldOuterImage9.Dispose()
             If showOuterWallPaper = True Then
                 If Exists(outerWallPaperPath) = 1 Then
-                    Form1.PictureBox8.BackgroundImage = Image.FromFile(outerWallPaperPath)
-                    Form1.PictureBox9.BackgroundImage = Image.FromFile(outerWallPaperPath)
+                    Dim outerImage As Image = Image.FromFile(outerWallPaperPath)
+                    Form1.PictureBox8.BackgroundImage = outerImage
+                    Form1.PictureBox9.BackgroundImage = outerImage
                 Else
                     If outerWallPaperPath = "" Then
                         Form17.Label1.Text = "域外壁紙ファイルが未設定です" & "　"
@@ -72,6 +84,7 @@ Module Module17
                         Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
                     End If
                     Form17.Show()
+                    wallPaperNotice = True
                 End If
             End If
 
@@ -119,6 +132,12 @@ Module Module17
                 Form1.PictureBox9.Left = Form1.PictureBox1.Right
                 Form1.PictureBox9.Width = screenSizeX - Form1.PictureBox1.Right
             End If
+        End If
+        ' WritePage closes Form17, so a wallpaper notice is shown once the pages are drawn.
+        If wallPaperNotice Then
+            Form17.Label1.Text = previousErrorMessage
+            Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
+            Form17.Show()
         End If
 
         If _bScreenMode Then
@@ -279,7 +298,9 @@ Module Module17
 
         With Form1.PictureBox7
             ' Each call draws onto a new bitmap. g is disposed once all lines are written.
+            Dim oldPageImage As Image = .Image
             .Image = New Bitmap(.Width, .Height)
+            If oldPageImage IsNot Nothing Then oldPageImage.Dispose()
             g = Graphics.FromImage(.Image)
         End With
 
