@@ -243,7 +243,7 @@ Module Module18_読み込み_展開
             ' Limits keep a margin because one source line can add several entries before this
             ' check runs. On any limit readFile returns 0 and lines already split are kept.
             If lPtr >= maxLptr - 100 Then
-                If taskTrayInMode = True Then MessageBox.Show("切り分けられた行の数が多くなり過ぎました　" & vbCrLf & "１行の文字数を多く設定してから読み直すか、　" & vbCrLf & "テキストを分割して読み直してください　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                If taskTrayInMode = False Then MessageBox.Show("切り分けられた行の数が多くなり過ぎました　" & vbCrLf & "１行の文字数を多く設定してから読み直すか、　" & vbCrLf & "テキストを分割して読み直してください　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 readFile = 0 : resetMouseCursor() : Exit While
             End If
 
