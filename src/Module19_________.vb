@@ -1033,10 +1033,9 @@ Module Module19_移動_サイズ変更
 		' can be one step larger than tested. The font size stays between 10 and 40.
 		If mainFontSize < 40 And (topMargin + lineLength * mainFontSize + (lineLength - 1) * characterSpace + endMargin + 8) < screenSizeY And (2 * leftMargin + lineSize * mainFontSize + (lineSize - 1) * lineSpace + 5) < screenSizeX Then
 			mainFontSize += 1
-			' The page is drawn before the spacing values below are recomputed from their
-			' percentages, so this draw uses the previous spacing. A font of 20 with
+			' The page is drawn after the spacing values below are recomputed from their
+			' percentages. A font of 20 with
 			' lineSpacePercentage 50 gives a lineSpace of 10.
-			wWritePage(startLine)
 			cForm5.lblFontSize.Text = mainFontSize
 			cForm5.lblLineLength.Text = lineLength
 			rubyFontSize = mainFontSize * rubyFontSizePercentage / 100
@@ -1045,6 +1044,7 @@ Module Module19_移動_サイズ変更
 			endMargin = mainFontSize * endMarginPercentage / 100
 			leftMargin = mainFontSize * leftMarginPercentage / 100
 			topMargin = mainFontSize * topMarginPercentage / 100
+			wWritePage(startLine)
 		End If
 	End Sub
 
@@ -1052,7 +1052,6 @@ Module Module19_移動_サイズ変更
 	Public Sub fontSizeMinus()
 		If mainFontSize > 10 Then
 			mainFontSize -= 1
-			wWritePage(startLine)
 			cForm5.lblFontSize.Text = mainFontSize
 			cForm5.lblLineLength.Text = lineLength
 			rubyFontSize = mainFontSize * rubyFontSizePercentage / 100
@@ -1061,6 +1060,7 @@ Module Module19_移動_サイズ変更
 			endMargin = mainFontSize * endMarginPercentage / 100
 			leftMargin = mainFontSize * leftMarginPercentage / 100
 			topMargin = mainFontSize * topMarginPercentage / 100
+			wWritePage(startLine)
 		End If
 	End Sub
 
@@ -1366,7 +1366,7 @@ Module Module19_移動_サイズ変更
 	''' side. With font 20, 10 lines, lineSpace 10 and margin 15, that is 200 + 90 + 30 = 320.
 	''' </summary>
 	Public Function pageSizeX(ByVal mainFontsSize As Integer, ByVal lineSize As Integer, ByVal leftMargin As Integer, ByVal lineSpace As Integer) As Integer
-		pageSizeX = mainFontSize * lineSize + lineSpace * (lineSize - 1) + leftMargin * 2
+		pageSizeX = mainFontsSize * lineSize + lineSpace * (lineSize - 1) + leftMargin * 2
 	End Function
 
 	''' <summary>
@@ -1375,7 +1375,7 @@ Module Module19_移動_サイズ変更
 	''' 20 = 678.
 	''' </summary>
 	Public Function pageSizeY(ByVal mainFontsSize As Integer, ByVal lineLength As Integer, ByVal topMargin As Integer, ByVal endMargin As Integer, ByVal characterSpase As Integer) As Integer
-		pageSizeY = mainFontSize * lineLength + characterSpace * (lineLength - 1) + topMargin + endMargin
+		pageSizeY = mainFontsSize * lineLength + characterSpase * (lineLength - 1) + topMargin + endMargin
 	End Function
 
 	'加算時にx軸方向に必要となるサイズをチェック（x軸）
@@ -1388,8 +1388,8 @@ Module Module19_移動_サイズ変更
 		Dim pis As Integer
 		Dim plms As Integer
 		If mainFontsSizePlus > 0 Then
-			pis = mainFontSize * lineSpacePercentage / 100
-			plms = mainFontSize * leftMarginPercentage / 100
+			pis = pfs * lineSpacePercentage / 100
+			plms = pfs * leftMarginPercentage / 100
 		Else
 			pis = lineSpace
 			plms = leftMargin
