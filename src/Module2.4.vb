@@ -52,7 +52,9 @@ Module Module2
         Dim pb = Form1.PictureBox1
         ' The bitmap takes the picture box size, so faceWidth and faceHeight must be set above
         ' before it is created.
+        Dim oldFaceImage As Image = pb.Image
         pb.Image = New System.Drawing.Bitmap(pb.Width, pb.Height)
+        If oldFaceImage IsNot Nothing Then oldFaceImage.Dispose()
         ' g stays in use through the settings dialog and the hint text, and is disposed only at
         ' the end of this routine.
         g = System.Drawing.Graphics.FromImage(pb.Image)
@@ -117,6 +119,7 @@ Module Module2
         blush = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(80, 255, 255, 255))
 
         g.DrawString("2007-2019", drawFont, blush, 0, 0)
+        blush.Dispose()
 
         g.ResetTransform()
         drawFont.Dispose()
