@@ -313,6 +313,11 @@ Partial Module Module2
         ' The same family list feeds all three font boxes and allFontName, so they list the fonts
         ' in the same order.
         Dim ffamilies() As System.Drawing.FontFamily = fonts.Families
+        fonts.Dispose()
+
+        cForm5.cmbMainFontName.Items.Clear()
+        cForm5.cmbBoldFontName.Items.Clear()
+        cForm5.cmbRubyFontName.Items.Clear()
 
         For Each tempfamily As System.Drawing.FontFamily In ffamilies
             ' Families with an empty name are left out of the boxes.
