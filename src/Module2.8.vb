@@ -392,8 +392,8 @@ Partial Module Module2
         Form1.PictureBox4.Height = buttonSize + 4
         Form1.PictureBox4.Width = 10
         Form1.PictureBox4.Top = y - buttonSize - 4
-        ' This bar starts at btnContinueFile's right edge, 2 + (buttonSize - 1) * 3 + buttonSize.
-        Form1.PictureBox4.Left = 2 + (buttonSize - 1) * 3 + buttonSize
+        ' This bar starts at btnEnd's right edge, 2 + (buttonSize - 1) * 4 + buttonSize.
+        Form1.PictureBox4.Left = 2 + (buttonSize - 1) * 4 + buttonSize
 
         ' These lines must come after the slider layout, because PictureBox2 and PictureBox5 copy
         ' its final Top, Left and Width. They replace the PictureBox2 Top and Left set above.
