@@ -78,8 +78,11 @@ Module Module20_諸機能実行
             Dim srcRect As New RectangleF(CSng(xx * (mm - 1) / mm), CSng(yy * (mm - 1) / mm), CSng(bmp.Width / mm), CSng(bmp.Height / mm))     ' 切り抜く部分を指定する
             Dim destRect As New RectangleF(0, 0, bmp.Width, bmp.Height)     '   出力部分を指定する
             g = Form1.PictureBox1.CreateGraphics()
+            g.Dispose()
             With Form1.PictureBox1
+                Dim oldImage As Image = .Image
                 .Image = New Bitmap(.Width, .Height)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 g = Graphics.FromImage(.Image)
             End With
             Dim iMode As System.Drawing.Drawing2D.InterpolationMode
@@ -116,8 +119,11 @@ Module Module20_諸機能実行
             Dim srcRect As New RectangleF(CSng(xx * (mm - 1) / mm), CSng(yy * (mm - 1) / mm), CSng(bmp.Width / mm), CSng(bmp.Height / mm))     ' 切り抜く部分を指定する
             Dim destRect As New RectangleF(0, 0, bmp.Width, bmp.Height)     '   出力部分を指定する
             g = Form1.PictureBox7.CreateGraphics()
+            g.Dispose()
             With Form1.PictureBox7
+                Dim oldImage As Image = .Image
                 .Image = New Bitmap(.Width, .Height)
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 g = Graphics.FromImage(.Image)
             End With
             Dim iMode As System.Drawing.Drawing2D.InterpolationMode
@@ -475,7 +481,9 @@ Module Module20_諸機能実行
             ' shows the file name.
             Try
                 cForm5.pnlWallPaperPicture.Visible = True
+                Dim oldWallPaper As System.Drawing.Image = cForm5.pnlWallPaperPicture.BackgroundImage
                 cForm5.pnlWallPaperPicture.BackgroundImage = System.Drawing.Image.FromFile(wallPaperPath)
+                If oldWallPaper IsNot Nothing Then oldWallPaper.Dispose()
             Catch
                 cForm5.pnlWallPaperPicture.Visible = False
             End Try
@@ -495,7 +503,9 @@ Module Module20_諸機能実行
             cForm5.lblOuterWallPaper.Text = "[" & System.IO.Path.GetFileName(outerWallPaperPath) & "]"
             Try
                 cForm5.pnlOuterWallPaperPicture.Visible = True
+                Dim oldOuterWallPaper As System.Drawing.Image = cForm5.pnlOuterWallPaperPicture.BackgroundImage
                 cForm5.pnlOuterWallPaperPicture.BackgroundImage = System.Drawing.Image.FromFile(outerWallPaperPath)
+                If oldOuterWallPaper IsNot Nothing Then oldOuterWallPaper.Dispose()
             Catch
                 cForm5.pnlOuterWallPaperPicture.Visible = False
             End Try
