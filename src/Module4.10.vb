@@ -193,6 +193,7 @@ Partial Module Module4
             If InStr(leftRotateCharacters, ch) Then
                 g.RotateTransform(-90)
             End If
+            fontBr.Dispose()
             If mode = 14 Or mode = 114 Then
                 ' The alpha is 255 × rubyEmphasizeLevel / 10, so the level must stay between 0 and
                 ' 10. Outside that range FromArgb throws.
@@ -206,6 +207,7 @@ Partial Module Module4
 
         sf.Dispose()
         fmtFont.Dispose()
+        fontBr.Dispose()
 
         rubyFontPoint = savePoint
 
@@ -294,6 +296,7 @@ Partial Module Module4
             End If
             g.ScaleTransform(1, 2)
 
+            fontBr.Dispose()
             If mode = 14 Or mode = 114 Then
                 fontBr = New SolidBrush(Color.FromArgb(CInt(255 * rubyEmphasizeLevel / 10), mainFontColor_R, mainFontColor_G, mainFontColor_B))
             Else
@@ -305,6 +308,7 @@ Partial Module Module4
 
         sf.Dispose()
         fmtFont.Dispose()
+        fontBr.Dispose()
 
         rubyFontPoint = savePoint
 
@@ -325,6 +329,7 @@ Partial Module Module4
         g.DrawString(ch, mjFont, fontBr, 0, 0)
         g.ResetTransform()
         mjFont.Dispose()
+        fontBr.Dispose()
 
     End Sub
 
