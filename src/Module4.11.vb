@@ -17,6 +17,7 @@ Partial Module Module4
                                        Form1.PictureBox7.Width, screenSizeY)
         End If
 
+        p.Dispose()
 
     End Sub
 
