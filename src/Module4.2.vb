@@ -115,6 +115,7 @@ Partial Module Module4
         If xchkMainEmphasize = True Then
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xxOffsetX1 * fontMagni + xxOffsetY1 + mainFontSize / 20 * fontMagni - mainFontSize / 24 * fontMagni - mainFontSize * (fontMagni - 1) + mainFontSize * 0.3 * fontMagni, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + xxOffsetX2 + xxOffsetY2 - mainFontSize / 10 * fontMagni - xxOffsetY3 - mainFontSize * 1.1 * fontMagni - (nn * (fontMagni - 1) * mainFontSize) + mainFontSize * 0.11 * fontMagni)
             g.ScaleTransform(1, 1)
+            myBrush1.Dispose()
             myBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, drawFontName1, myBrush1, vX(ch, drawFontName1, myStringFormat1), 0, myStringFormat1)
             g.ResetTransform()
@@ -122,6 +123,7 @@ Partial Module Module4
 
         myStringFormat1.Dispose()
         drawFontName1.Dispose()
+        myBrush1.Dispose()
 
     End Sub
 
@@ -194,12 +196,14 @@ Partial Module Module4
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xxOffsetX1 * fontMagni + xxOffsetY1 + mainFontSize / 20 * fontMagni - mainFontSize / 24 * fontMagni - mainFontSize * (fontMagni - 1) + mainFontSize * 0.8 * fontMagni, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + xxOffsetX2 + xxOffsetY2 - mainFontSize / 10 * fontMagni - xxOffsetY3 - mainFontSize * 1.1 * fontMagni - (nn * (fontMagni - 1) * mainFontSize) + mainFontSize * 0.5 * fontMagni)
             g.ScaleTransform(1, 1)
             If fHanOrZen(ch) = 1 Then g.RotateTransform(270)
+            myBrush1.Dispose()
             myBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, drawFontName1, myBrush1, 0, 0)
             g.ResetTransform()
         End If
 
         drawFontName1.Dispose()
+        myBrush1.Dispose()
 
     End Sub
 
@@ -268,12 +272,14 @@ Partial Module Module4
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xxOffsetX1 * fontMagni + xxOffsetY1 + mainFontSize / 20 * fontMagni - mainFontSize / 24 * fontMagni - mainFontSize * (fontMagni - 1) + mainFontSize * 0.8 * fontMagni, topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + xxOffsetX2 + xxOffsetY2 - mainFontSize / 10 * fontMagni - xxOffsetY3 - mainFontSize * 1.1 * fontMagni - (nn * (fontMagni - 1) * mainFontSize) - mainFontSize * 0.1 * fontMagni)
             g.ScaleTransform(1, 1)
             If fHanOrZen(ch) = 1 Then g.RotateTransform(270)
+            myBrush1.Dispose()
             myBrush1 = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, drawFontName1, myBrush1, 0, 0)
             g.ResetTransform()
         End If
 
         drawFontName1.Dispose()
+        myBrush1.Dispose()
 
     End Sub
 
@@ -319,6 +325,9 @@ Partial Module Module4
         g.ResetTransform()
 
         drawFont1.Dispose()
+        myBrush1.Dispose()
+        myBrush4.Dispose()
+        myPen.Dispose()
 
     End Sub
 
