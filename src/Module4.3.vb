@@ -17,6 +17,7 @@ Partial Module Module4
                                 CSng(mainFontSize))
             Next
         Next
+        pen1.Dispose()
     End Sub
 
 End Module
