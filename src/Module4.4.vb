@@ -392,6 +392,7 @@ LABEL1:
                 g.ScaleTransform(1, 1)
                 ' Alpha is 255 * level / 10, so mainEmphasizeLevel must stay within 0 to 10.
                 ' Color.FromArgb throws above 255. Level 3 gives 76.5, which rounds to 76.
+                drawBrush.Dispose()
                 drawBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
                 g.DrawString(ch, drawFont, drawBrush, vX(ch, drawFont, sf), 0, sf)
                 g.ResetTransform()
@@ -588,6 +589,7 @@ LABEL1:
                 If type = 3 Or type = 4 Then
                     g.ScaleTransform(0.8, 0.8)
                 End If
+                drawBrush.Dispose()
                 drawBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
 
                 g.DrawString(ch, drawFont, drawBrush, vX(ch, drawFont, sf), 0, sf)
@@ -605,6 +607,7 @@ LABEL2:
 
         sf.Dispose()
         drawFont.Dispose()
+        drawBrush.Dispose()
     End Sub
 
     ' Mono (libgdiplus) ends DirectionVertical text at the layout point, Windows starts it there:
