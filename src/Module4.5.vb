@@ -111,6 +111,7 @@ Partial Module Module4
             g.RotateTransform(90.0F)
             ' Alpha is 255 × mainEmphasizeLevel / 10, so the level must stay within 0–10 or
             ' FromArgb throws; level 5 gives 127.5, which CInt rounds to 128.
+            sb.Dispose()
             sb = New SolidBrush(Color.FromArgb(CInt(255 * mainEmphasizeLevel / 10), brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, fnt, sb, vX(ch, fnt, sf), 0, sf)
             '変換をリセットする
@@ -122,6 +123,7 @@ Partial Module Module4
         '後始末をする
         sf.Dispose()
         fnt.Dispose()
+        sb.Dispose()
 
 
     End Sub
