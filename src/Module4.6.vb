@@ -506,6 +506,7 @@ Partial Module Module4
             '文字列の描画
 
 
+            hbrush.Dispose()
             hbrush = New SolidBrush(Color.FromArgb(CInt(255 * mainEmphasizeLevel / 10), brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, fontM, hbrush, vX(ch, fontM, strForm), 0, strForm)
             g.ResetTransform()
@@ -514,6 +515,7 @@ Partial Module Module4
         prevCh = ""
 
         strForm.Dispose()
+        hbrush.Dispose()
 
         fontM.Dispose()
         ' This restores the user's font so the next character starts from the chosen name, not
