@@ -11,8 +11,6 @@ Partial Module Module4
         Dim tx As Integer
         Dim ty As Integer
 
-        fnt = New Font(mainFontName, CSng(mainFontPoint * fontMagni))
-
         setBrashColor(ch)
         bb = New SolidBrush(Color.FromArgb(255, brashColor_R, brashColor_G, brashColor_B))
 
@@ -89,6 +87,8 @@ Partial Module Module4
         ' becomes 6. ty is used unscaled.
         tx = CInt(tx * mainFontSize / 22)
 
+        fnt = New Font(mainFontName, CSng(mainFontPoint * fontMagni))
+
         g.PageUnit = GraphicsUnit.Pixel
 
         Dim sf As StringFormat = New StringFormat(StringFormatFlags.DirectionVertical)
@@ -115,6 +115,7 @@ Partial Module Module4
             ' Alpha is 255 * mainEmphasizeLevel / 10, so level 10 gives 255 and level 5 gives
             ' 127.5, which converts to 128. Color.FromArgb throws outside 0 to 255, so the level
             ' must stay between 0 and 10.
+            bb.Dispose()
             bb = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
 
@@ -123,6 +124,7 @@ Partial Module Module4
 
         sf.Dispose()
         fnt.Dispose()
+        bb.Dispose()
 
     End Sub
 
@@ -136,7 +138,6 @@ Partial Module Module4
         Dim tx As Integer
         Dim ty As Integer
 
-        fnt = New Font(mainFontName, CSng(mainFontPoint * fontMagni))
         setBrashColor(ch)
         bb = New SolidBrush(Color.FromArgb(255, brashColor_R, brashColor_G, brashColor_B))
 
@@ -200,6 +201,8 @@ Partial Module Module4
 
         tx = CInt(tx * mainFontSize / 22)
 
+        fnt = New Font(mainFontName, CSng(mainFontPoint * fontMagni))
+
         g.PageUnit = GraphicsUnit.Pixel
 
         Dim sf As StringFormat = New StringFormat(StringFormatFlags.DirectionVertical)
@@ -220,6 +223,7 @@ Partial Module Module4
                       - mainFontSize * (fontMagni - 1)), _
                        CSng(topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + ty + mainFontSize / 2 * fontMagni - rr))
             g.ScaleTransform(1.0F, 1.0F)
+            bb.Dispose()
             bb = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
             g.ResetTransform()
@@ -228,6 +232,7 @@ Partial Module Module4
         sf.Dispose()
 
         fnt.Dispose()
+        bb.Dispose()
 
     End Sub
     ''' <summary>
@@ -354,6 +359,7 @@ Partial Module Module4
 
             g.ScaleTransform(1.0F, 1.0F)
             g.RotateTransform(90)
+            bb.Dispose()
             bb = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, fnt, bb, vX(ch, fnt, sf), 0, sf)
 
@@ -370,6 +376,7 @@ Partial Module Module4
 
         sf.Dispose()
         fnt.Dispose()
+        bb.Dispose()
 
     End Sub
 
