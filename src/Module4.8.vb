@@ -130,6 +130,7 @@ Partial Module Module4
             g.RotateTransform(90)
             ' Alpha is 255 * level / 10, so level 5 gives 128. The level must stay within 0 to 10,
             ' or FromArgb throws.
+            solidBrush.Dispose()
             solidBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, MS_Mincho, solidBrush, vX(ch, MS_Mincho, sf), 0, sf)
             g.ResetTransform()
@@ -142,6 +143,7 @@ Partial Module Module4
             prevCh = ""
         End If
 
+        solidBrush.Dispose()
         sf.Dispose()
         MS_Mincho.Dispose()
     End Sub
@@ -192,12 +194,14 @@ Partial Module Module4
         If xchkMainEmphasize = True Then
             g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) + xxOffset + xx2 * fontMagni - mainFontSize * (fontMagni - 1), topMargin + (nn - 1) * (mainFontSize + characterSpace) * fontMagni + yyOffset + yy2 - mainFontSize * fontMagni * 0.25)
             g.ScaleTransform(1.0 * fontMagni, (2 + (characterSpace + mainFontSize * 0.11) / mainFontSize) * fontMagni)
+            solidBrush.Dispose()
             solidBrush = New SolidBrush(Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
             g.DrawString(ch, MS_Mincho, solidBrush, vX(ch, MS_Mincho, sf), 0, sf)
             g.ResetTransform()
         End If
         ' A stretched character never starts bracket spacing for the next one.
         prevCh = ""
+        solidBrush.Dispose()
         sf.Dispose()
         MS_Mincho.Dispose()
     End Sub
@@ -284,6 +288,7 @@ Partial Module Module4
                 g.TranslateTransform(leftMargin + (lineSize - mm) * (mainFontSize + lineSpace) - rubyFontSize * 1 + 3 + xxOffset + autoRubyShiftX - mainFontSize * (fontMagni - 1) - tmp2 - 3, topMargin + tmp + yyOffset + userRubyYYOffset + 2)
             End If
             g.ScaleTransform(1, 1)
+            solidBrush.Dispose()
             solidBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
             g.DrawString(ch, rubi_Mincho, solidBrush, vX(ch, rubi_Mincho, sf), 0, sf)
             g.ResetTransform()
@@ -291,6 +296,7 @@ Partial Module Module4
 
         sf.Dispose()
         rubi_Mincho.Dispose()
+        solidBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Draws the marker line beside an annotated span. Captions get no line.
@@ -328,6 +334,7 @@ Partial Module Module4
                 g.DrawLine(myPen, New Point(x, y1 + 1), New Point(x, y2))
                 g.DrawLine(myPen, New Point(x - 4, y2 - 3), New Point(x, y2 + 1))
         End Select
+        myPen.Dispose()
     End Sub
 
 End Module
