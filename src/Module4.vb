@@ -703,6 +703,7 @@ Partial Module Module4
                 ' Alpha is 255 × mainEmphasizeLevel / 10, so the level must stay within 0 to 10. A
                 ' level of 10 is opaque, and 5 gives 127.5, which rounds to 128. Anything over 10
                 ' exceeds 255, which FromArgb rejects.
+                sb1.Dispose()
                 sb1 = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(255 * mainEmphasizeLevel / 10, brashColor_R, brashColor_G, brashColor_B))
 
                 If c = "ﾟ" Then
@@ -716,6 +717,7 @@ Partial Module Module4
 
             End If
             sf1.Dispose()
+            sb1.Dispose()
             g1.Dispose()
 
             If i = 1 And Len(str) = 2 And ((c1 = "'" Or c1 = "’") And (c2 = "s" Or c2 = "ｓ" Or c2 = "S" Or c2 = "Ｓ")) Then
