@@ -43,6 +43,7 @@ Partial Module Module4
 				' gap.
 				g.DrawLine(ppen, cent1, topPosL - 1, cent1, endPosL)																										'真ん中の縦線
 		End Select
+		ppen.Dispose()
 	End Sub
 
 	''' <summary>
@@ -234,6 +235,7 @@ Partial Module Module4
 				' The emphasis overlay redraws the glyph with alpha 255 × level / 10. Level 5
 				' gives 128 and level 10 is opaque. A level above 10 pushes alpha past 255, which
 				' FromArgb rejects.
+				myBrush.Dispose()
 				myBrush = New SolidBrush(Color.FromArgb(CInt((&HFF * mainEmphasizeLevel) / 10), brashColor_R, brashColor_G, brashColor_B))	'テキストを描く時の色の設定
 				g.DrawString(txt, mainFont, myBrush, vX(txt, mainFont, sf), 0, sf)	'文字列を座標　x:0 y:0に描く
 
@@ -243,6 +245,7 @@ Partial Module Module4
 
 			sf.Dispose()
 			mainFont.Dispose()
+			myBrush.Dispose()
 			mm = mm - (0.2 * fontMagni)
 		Next ii
 	End Sub
