@@ -112,6 +112,7 @@ Module Module5_画像
 
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
             g.DrawImage(orgImage, xx0, yy1, pWidth, pHeight)
+            orgImage.Dispose()
 
             Exit Sub
         End If
@@ -158,10 +159,12 @@ Module Module5_画像
 
         g.InterpolationMode = InterpolationMode.HighQualityBicubic
         g.DrawImage(orgImage, xx0, yy1, pWidth, pHeight)
+        orgImage.Dispose()
 
         Exit Sub
 
 READ_ERROR:
+        If orgImage IsNot Nothing Then orgImage.Dispose()
         writeChuukiCharacterCenter("画像ファイルに異常があります　" & Path.GetDirectoryName(currentFilePath) & "\" & fileName, "$$", mm, 0)
 
     End Sub
@@ -191,10 +194,13 @@ READ_ERROR:
             Exit Sub
         End If
 
-        Dim SrcImg As New IO.FileStream(chuukiPicturePath, IO.FileMode.Open, IO.FileAccess.Read)
-        Dim pWidthOrg As Integer = Image.FromStream(SrcImg).Width
-        Dim pHeightOrg As Integer = Image.FromStream(SrcImg).Height
-        SrcImg.Close()
+        Dim pWidthOrg As Integer, pHeightOrg As Integer
+        Using SrcImg As New IO.FileStream(chuukiPicturePath, IO.FileMode.Open, IO.FileAccess.Read)
+            Using srcImage As Image = Image.FromStream(SrcImg)
+                pWidthOrg = srcImage.Width
+                pHeightOrg = srcImage.Height
+            End Using
+        End Using
 
         ' The size is a pictMagni percentage. Example: 800x600 at 150 gives 1200x900.
         Dim pictWidth As Integer = pWidthOrg * pictMagni / 100
