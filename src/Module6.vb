@@ -242,14 +242,14 @@ Module Module6
                                 kt = "∃［＃２段階大きい文字］≡"
                                 GoTo endp
                             ElseIf Left(kt, 2) = "h3" Then
-                                kt = "［＃１段階大きい文字］≡"
+                                kt = "∃［＃１段階大きい文字］≡"
                                 GoTo endp
                             ElseIf Left(kt, 2) = "h4" Then
                                 kt = "∃［＃１段階大きい文字］≡"
                                 GoTo endp
                             End If
                         End If
-                        If Left(kt, 4) = "div " Then
+                        If Left(kt, 4) = "div " Or kt = "div" Then
                             ' Every div with attributes pushes a slot, even when none of the
                             ' classes below match. Its </div> then pops an empty string and adds
                             ' nothing.
@@ -299,7 +299,6 @@ Module Module6
                             ElseIf InStr(kt, "keigakomi") <> 0 Then
                                 kt = "∃［＃ここから罫囲み］<br>"
                                 divStack(ndivStack) = "∃［＃ここで罫囲み終わり］<br>"
-                                ndivStack = ndivStack + 1
                                 GoTo endp
                             End If
                         End If
@@ -316,7 +315,7 @@ Module Module6
                             ndivStack = ndivStack - 1
                             If ndivStack < 0 Then GoTo endp
                         Else
-                            If Left(kt, 4) = "sup " Then
+                            If Left(kt, 4) = "sup " Or kt = "sup" Then
                                 nsupStack = nsupStack + 1
                                 supStack(nsupStack) = ""
                                 If InStr(kt, "superscript") <> 0 Then
@@ -338,7 +337,7 @@ Module Module6
                                 nsupStack = nsupStack - 1
                                 If nsupStack < 0 Then GoTo endp
                             Else
-                                If Left(kt, 4) = "sub " Then
+                                If Left(kt, 4) = "sub " Or kt = "sub" Then
                                     nsubStack = nsubStack + 1
                                     subStack(nsubStack) = ""
                                     If InStr(kt, "subscript") <> 0 Then
@@ -457,7 +456,7 @@ Module Module6
                                         ' written back and dropped in the last pass.
                                         If Left(kt, 5) = "font " Or Left(kt, 7) = "t-font " Then
                                             If InStr(kt, "ゴシック") <> 0 Then
-                                                kt = "<@-gf>"
+                                                kt = "<@_gf>"
                                                 lineWork = "g"
                                                 GoTo endp
                                             End If
@@ -759,10 +758,11 @@ cont5:                          lp1 = lp1 + 1
                         Exit While
                     End If
                     Dim PTR111 As Integer = InStr(PTR11, tempText1, ">", CompareMethod.Text)
-                    Dim lw = Mid(tempText1, PTR11, PTR111)
+                    Dim lw = Mid(tempText1, PTR11, PTR111 - PTR11 + 1)
                     If InStr(lw, "note") = 0 Then
-                        result1.Append(Mid(tempText, PTR))
-                        Exit While
+                        result1.Append(Mid(tempText, PTR, PTR111 - PTR + 1))
+                        PTR = PTR111 + 1
+                        Continue While
                     End If
                     result1.Append(Mid(tempText, PTR, PTR11 - PTR))
 
@@ -802,10 +802,11 @@ cont5:                          lp1 = lp1 + 1
                         Exit While
                     End If
                     Dim PTR111 As Integer = InStr(PTR11, tempText1, ">", CompareMethod.Text)
-                    Dim lw = Mid(tempText1, PTR11, PTR111)
+                    Dim lw = Mid(tempText1, PTR11, PTR111 - PTR11 + 1)
                     If InStr(lw, "warichu") = 0 Then
-                        result1.Append(Mid(tempText, PTR))
-                        Exit While
+                        result1.Append(Mid(tempText, PTR, PTR111 - PTR + 1))
+                        PTR = PTR111 + 1
+                        Continue While
                     End If
                     result1.Append(Mid(tempText, PTR, PTR11 - PTR))
 
@@ -853,10 +854,11 @@ cont5:                          lp1 = lp1 + 1
                         Exit While
                     End If
                     Dim PTR111 As Integer = InStr(PTR11, tempText1, ">", CompareMethod.Text)
-                    Dim lw = Mid(tempText1, PTR11, PTR111)
+                    Dim lw = Mid(tempText1, PTR11, PTR111 - PTR11 + 1)
                     If InStr(lw, "futoji") = 0 Then
-                        result1.Append(Mid(tempText, PTR))
-                        Exit While
+                        result1.Append(Mid(tempText, PTR, PTR111 - PTR + 1))
+                        PTR = PTR111 + 1
+                        Continue While
                     End If
                     result1.Append(Mid(tempText, PTR, PTR11 - PTR))
 
@@ -898,10 +900,11 @@ cont5:                          lp1 = lp1 + 1
                         Exit While
                     End If
                     Dim PTR111 As Integer = InStr(PTR11, tempText1, ">", CompareMethod.Text)
-                    Dim lw = Mid(tempText1, PTR11, PTR111)
+                    Dim lw = Mid(tempText1, PTR11, PTR111 - PTR11 + 1)
                     If InStr(lw, "shatai") = 0 Then
-                        result1.Append(Mid(tempText, PTR))
-                        Exit While
+                        result1.Append(Mid(tempText, PTR, PTR111 - PTR + 1))
+                        PTR = PTR111 + 1
+                        Continue While
                     End If
                     result1.Append(Mid(tempText, PTR, PTR11 - PTR))
 
@@ -942,10 +945,11 @@ cont5:                          lp1 = lp1 + 1
                         Exit While
                     End If
                     Dim PTR111 As Integer = InStr(PTR11, tempText1, ">", CompareMethod.Text)
-                    Dim lw = Mid(tempText1, PTR11, PTR111)
+                    Dim lw = Mid(tempText1, PTR11, PTR111 - PTR11 + 1)
                     If InStr(lw, "keigakomi") = 0 Then
-                        result1.Append(Mid(tempText, PTR))
-                        Exit While
+                        result1.Append(Mid(tempText, PTR, PTR111 - PTR + 1))
+                        PTR = PTR111 + 1
+                        Continue While
                     End If
                     result1.Append(Mid(tempText, PTR, PTR11 - PTR))
 
