@@ -757,7 +757,7 @@ Public Class Form24
 
             ' Archives go through archiveSelect first, and any result other than 1 cancels the
             ' open. After that the selected inner file is loaded.
-            If InStr(".lzh .zip .rar", Path.GetExtension(newOpenFileName).ToLower) Then
+            If Path.GetExtension(newOpenFileName) <> "" AndAlso InStr(".lzh .zip .rar", Path.GetExtension(newOpenFileName).ToLower) Then
 
                 fileNewOpenReturnMode = archiveSelect(newOpenFileName, archiveModeBoifore)
 

@@ -47,7 +47,7 @@ Partial Module Module2
 
     ' UTF-8/UTF-16 のテキストなら True（無い・空・開けないファイルと、SJIS に変換して読む HTML は False）
     Public Function isUnicode(ByVal path As String) As Boolean
-        If InStr(htmlExtension, System.IO.Path.GetExtension(path).ToLower()) <> 0 Then Return False
+        If System.IO.Path.GetExtension(path) <> "" AndAlso InStr(htmlExtension, System.IO.Path.GetExtension(path).ToLower()) <> 0 Then Return False
         Try
             Dim b As Byte() = System.IO.File.ReadAllBytes(path)
             If b.Length >= 2 AndAlso ((b(0) = &HFF And b(1) = &HFE) Or (b(0) = &HFE And b(1) = &HFF)) Then Return True
