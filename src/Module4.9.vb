@@ -37,6 +37,7 @@ Partial Module Module4
             ' The second pass draws the same glyph at the same origin, so the glyph darkens. Alpha
             ' is 255 * rubyEmphasizeLevel / 10, so level 4 gives 102. Levels outside 0 to 10 push
             ' alpha out of 0 to 255, and Color.FromArgb then throws.
+            RubyBrush.Dispose()
             RubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
             g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
@@ -44,6 +45,7 @@ Partial Module Module4
         'メモリ開放
         fmt.Dispose()
         rubyFontType.Dispose()
+        RubyBrush.Dispose()
     End Sub
     Public Sub writeChuukiCharacterRight(ByVal ch As String, ByVal allStr As String, ByVal mm As Decimal, ByVal tPos As Decimal)
         Dim tPosOffsetTmp As Decimal
@@ -75,6 +77,7 @@ Partial Module Module4
             'ルビの書き出し
             g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))) + (mainFontSize * 0.5), (topMargin + tPosOffsetTmp + userRubyYYOffset))
             g.ScaleTransform(1, 1)
+            RubyBrush.Dispose()
             RubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
             g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
@@ -82,6 +85,7 @@ Partial Module Module4
         'メモリ開放
         fmt.Dispose()
         rubyFontType.Dispose()
+        RubyBrush.Dispose()
     End Sub
     Public Sub writeChuukiCharacterLeft(ByVal ch As String, ByVal allStr As String, ByVal mm As Decimal, ByVal tPos As Decimal)
         Dim tPosOffsetTmp As Decimal
@@ -112,6 +116,7 @@ Partial Module Module4
             'ルビの書き出し
             g.TranslateTransform((leftMargin + ((lineSize - mm) * (mainFontSize + lineSpace))), (topMargin + tPosOffsetTmp + userRubyYYOffset))
             g.ScaleTransform(1, 1)
+            RubyBrush.Dispose()
             RubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, chuukiColor_R, chuukiColor_G, chuukiColor_B))
             g.DrawString(ch, rubyFontType, rubyBrush, vX(ch, rubyFontType, fmt), 0, fmt)
             g.ResetTransform()
@@ -119,6 +124,7 @@ Partial Module Module4
         'メモリ開放
         fmt.Dispose()
         rubyFontType.Dispose()
+        RubyBrush.Dispose()
     End Sub
     '表示ルーチン
     '返り点の表示
@@ -156,6 +162,7 @@ Partial Module Module4
                 'ルビの書き出し
                 g.TranslateTransform(xxTmp, yyTmp)
                 g.ScaleTransform(1, 1)
+                rubyBrush.Dispose()
                 rubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, kaeritenColor_R, kaeritenColor_G, kaeritenColor_B))
                 g.DrawString(chTmp, rubyFontType, rubyBrush, vX(chTmp, rubyFontType, fmt), 0, fmt)
                 g.ResetTransform()
@@ -168,6 +175,7 @@ Partial Module Module4
         'メモリ開放
         fmt.Dispose()
         rubyFontType.Dispose()
+        rubyBrush.Dispose()
     End Sub
     Public Sub writeKuntenCharacter(ByVal ch As String, ByVal allStr As String, ByVal mm As Decimal, ByVal tPos As Decimal, ByVal jisageOffset As Decimal)
         Dim ii As Integer
@@ -201,6 +209,7 @@ Partial Module Module4
                 'ルビの書き出し
                 g.TranslateTransform(xxTmp, yyTmp)
                 g.ScaleTransform(1, 1)
+                rubyBrush.Dispose()
                 rubyBrush = New SolidBrush(Color.FromArgb(255 * rubyEmphasizeLevel / 10, kaeritenColor_R, kaeritenColor_G, kaeritenColor_B))
                 g.DrawString(chTmp, rubyFontType, rubyBrush, vX(chTmp, rubyFontType, fmt), 0, fmt)
                 g.ResetTransform()
@@ -212,6 +221,7 @@ Partial Module Module4
         'メモリ開放
         fmt.Dispose()
         rubyFontType.Dispose()
+        rubyBrush.Dispose()
     End Sub
     Public Sub writeBousen(ByVal allStr As String, ByVal mm As Integer, ByVal tPos As Integer, ByVal ePos As Integer, ByVal jisageOffset As Decimal, ByVal mode As Byte)
         Dim xx As Integer
@@ -270,6 +280,7 @@ Partial Module Module4
 
         '二重波線
         If mode = 7 Then
+            tesen.Dispose()
             tesen = New Pen(Color.FromArgb(255, rubyFontColor_R, rubyFontColor_G, rubyFontColor_B))
             If wHenkei = True Then
                 xx = xx - 2
@@ -278,6 +289,7 @@ Partial Module Module4
             End If
             g.DrawLine(tesen, New Point(xx, yy), New Point(xx, ey))
         End If
+        tesen.Dispose()
     End Sub
     Public Sub writeNamisen(ByVal allStr As String, ByVal mm As Integer, ByVal tPos As Integer, ByVal ePos As Integer, ByVal jisageOffset As Decimal, ByVal mode As Byte)
         Dim xx As Decimal
@@ -342,6 +354,7 @@ Partial Module Module4
             g.DrawLine(tesen, New Point(xx + offset, i + 1), New Point(xx + offset + offset2, i + 1))
             i = i + 1
         Loop
+        tesen.Dispose()
     End Sub
     'ノンブルや表示行を示す文字の表示
     '「ノンブル」は縦書き版書籍の「柱」にある数字のことを、印刷業界ではこう呼ぶらしい。
@@ -375,6 +388,7 @@ Partial Module Module4
         g.DrawString(ch, drowFontType, drawBrush, 0, 0)
         g.ResetTransform()
         drowFontType.Dispose()
+        drawBrush.Dispose()
 
     End Sub
     '「しおり」の表示
@@ -395,6 +409,7 @@ Partial Module Module4
         g.DrawString("■", drowFontType, drawBrush, 0, 0)
         g.ResetTransform()
 
+        drawBrush.Dispose()
         drawBrush = New System.Drawing.SolidBrush(Color.White)
         '描画位置の基準をピクセルにする
         g.PageUnit = GraphicsUnit.Pixel
@@ -406,6 +421,7 @@ Partial Module Module4
         g.DrawString(ch, drowFontType, drawBrush, 0, 0)
         g.ResetTransform()
         drowFontType.Dispose()
+        drawBrush.Dispose()
     End Sub
 
 End Module
