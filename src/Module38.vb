@@ -79,7 +79,9 @@ Module Module38
             ' A fresh bitmap is created each render. g is the module-wide Graphics that all
             ' drawing helpers use, so it must exist before writeLine and is disposed only after
             ' the last line is drawn.
+            Dim oldPageImage As Image = .Image
             .Image = New System.Drawing.Bitmap(.Width, .Height)
+            If oldPageImage IsNot Nothing Then oldPageImage.Dispose()
             g = Graphics.FromImage(.Image)
         End With
 
@@ -1422,6 +1424,8 @@ Module Module38
                                         xpos1 = topMargin + (xpos11 - 1) * (mainFontSize + characterSpace) - (mainFontSize * (fontMagni - 1))
                                         xpos2 = topMargin + (xpos11 * (mainFontSize + characterSpace))
                                         g.DrawLine(p, New Point(xpos22, xpos1 + 1), New Point(xpos22, xpos2))
+                                        p.Dispose()
+                                        Image1.Dispose()
 
                                     Catch ex As Exception
                                         MessageBox.Show("画像ファイル　" + Path.GetDirectoryName(currentFilePath) + "\" + str1 + vbNewLine & vbNewLine & "が読み込めません　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Hand)
