@@ -113,10 +113,10 @@ Public Class Form24
             ServicePointManager.SecurityProtocol = 0 _
                            Or SecurityProtocolType.Tls11 _
                            Or SecurityProtocolType.Tls12
-            Dim wc As New WebClient
-            wc.Headers.Add("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; WOW64; Trident/5.0; YTB730)")
-            wc.DownloadFile(downFile, maeFile)
-            wc.Dispose()
+            Using wc As New WebClient
+                wc.Headers.Add("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; WOW64; Trident/5.0; YTB730)")
+                wc.DownloadFile(downFile, maeFile)
+            End Using
             Form38.Close()
 
             ' The entry names are decoded as Shift_JIS, and the csv is read with the same
@@ -321,9 +321,9 @@ Public Class Form24
         downloadZipPath = ""
         downloadHtmlPath = ""
 
+        Dim wc As New WebClient
         Try
 
-            Dim wc As New WebClient
 
             wc.Headers.Add("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; WOW64; Trident/5.0; YTB730)")
             wc.DownloadFile(OpenPageUrl, downloadPagePath)
@@ -468,6 +468,8 @@ Public Class Form24
             downloadZipPath = ""
             downloadHtmlPath = ""
 
+        Finally
+            wc.Dispose()
         End Try
 
     End Sub
