@@ -278,7 +278,7 @@ Module Module19_移動_サイズ変更
 										Exit For
 									End If
 								Next
-								fileArchive(archiveFileList(j + 1))
+								If j < archiveFileCount Then fileArchive(archiveFileList(j + 1))
 							End If
 						End If
 					End If
@@ -521,7 +521,7 @@ Module Module19_移動_サイズ変更
 										Exit For
 									End If
 								Next
-								fileArchive(archiveFileList(j - 1))
+								If j < archiveFileCount Then fileArchive(archiveFileList(j - 1))
 							End If
 						End If
 					End If
@@ -610,7 +610,7 @@ Module Module19_移動_サイズ変更
 										Exit For
 									End If
 								Next
-								fileArchive(archiveFileList(j + 1))
+								If j < archiveFileCount Then fileArchive(archiveFileList(j + 1))
 							End If
 						End If
 					End If
@@ -693,7 +693,7 @@ Module Module19_移動_サイズ変更
 										Exit For
 									End If
 								Next
-								fileArchive(archiveFileList(j - 1))
+								If j < archiveFileCount Then fileArchive(archiveFileList(j - 1))
 							End If
 						End If
 					End If
