@@ -69,6 +69,9 @@ Public Class ArchiveUrlTests
                        Dim saved = Path.Combine(dir, "猫.txt")
                        Assert.True(File.Exists(saved))
                        Assert.Equal(saved, Mid(history(0).filePath, 3))
+                       cForm25.ComboBox1.Text = "http://" ' clicked into while still being typed
+                       For i = 1 To 2 : GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cForm25.ComboBox1, {EventArgs.Empty}) : Next
+                       Assert.Equal(url, thisUrl)
                        cForm25.Hide()
                    End Sub)
         Finally

@@ -82,6 +82,21 @@ Public Class FormsBTests
                    Assert.Equal(0, pageStep)
                    Assert.Equal(nextStopPage, saveThisPage)   ' stopped after page index start - 1 + 10
                    Assert.True(saveThisPage < saveEndPage - 1)
+
+                   savePageEntrance() ' 11 pages end at the pause index: no pause after the last one
+                   cForm20.optSaveSerial.Checked = True
+                   cForm20.numStartPage.Value = cForm20.numStartPage.Minimum
+                   cForm20.numEndPage.Value = cForm20.numStartPage.Value + 10
+                   paused = 0
+                   Answering(Sub(f)
+                                 Dim f21 = TryCast(f, Form21)
+                                 If f21 Is Nothing Then f.Close() : Return
+                                 paused += 1
+                                 f21.btnContinue.PerformClick()
+                             End Sub,
+                             Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(cForm20.btnExcute, {EventArgs.Empty}))
+                   cForm20.Hide()
+                   Assert.Equal(0, paused)
                End Sub)
     End Sub
 

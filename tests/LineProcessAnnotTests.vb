@@ -50,6 +50,9 @@ Public Class LineProcessAnnotTests
                    Dim pl = Enumerable.Range(line(0).chuukiTopIndex, line(0).chuukiNum).Select(Function(i) chuuki(i).pictureWidth).ToArray()
                    Assert.Equal({"0:1-1:ほげ", "0:2-2:ママ", "0:4-4:「未知」、X", "0:5-5:data.csv"}, C(0))
                    Assert.Equal({0, 1, 2, 1}, pl)
+                   Assert.Equal(0, UI.Answering(Sub(f) f.Close(), Sub() Open("あい［＃閉じ忘れ" & vbCrLf & "次の行" & vbCrLf)))
+                   Assert.Equal("あい［＃閉じ忘れ", line(0).dataStr)
+                   Assert.Equal("次の行", line(1).dataStr)
                End Sub)
     End Sub
 
@@ -83,6 +86,11 @@ Public Class LineProcessAnnotTests
                    Assert.Equal(1, warichuuCounter)
                    Assert.Equal(1, chiisaimojiCounter)
                    Assert.False(DraroDor.My.MyProject.Forms.form41.Visible)
+                   chiisaimojiKakkoFlag = True
+                   Open("［＃２段階小さな文字］小" & vbCrLf & "字［＃小さな文字終わり］" & vbCrLf)
+                   chiisaimojiKakkoFlag = saved(2)
+                   Assert.Equal(chiisaimojiKakkoL & "小", line(0).dataStr)
+                   Assert.Equal("字" & chiisaimojiKakkoR, line(1).dataStr)
                End Sub)
     End Sub
 

@@ -63,6 +63,12 @@ Public Class ReadingJobsTests
                    Raise(f.PictureBox1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {books(1)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                    Assert.Equal("二の本", line(0).dataStr)
 
+                   Dim plain = Path.Combine(Path.GetDirectoryName(books(0)), "README")
+                   File.WriteAllText(plain, "一行目" & vbCrLf & "二行目" & vbCrLf)
+                   Assert.Equal(0, UI.Answering(Sub(d) d.Close(), Sub() callFileNewOpen(plain)))
+                   Assert.Equal(plain, currentFilePath)
+                   Assert.Equal("二行目", line(1).dataStr)
+
                    fileCommandLineOpen(books(0), 119)
                    Assert.False(fileCommandLineOpenErrorFlag)
                    Assert.Equal(119, line(startLine).orgLineNum)

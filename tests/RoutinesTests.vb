@@ -11,6 +11,20 @@ Public Class RoutinesTests
         Assert.Contains(body, File.ReadAllText(tempFilePath, Text.Encoding.GetEncoding(932)))
     End Sub
 
+    ' Plain <sup>/<sub>, a framed div, and a 割り注 span after a span of another class all convert.
+    <Fact>
+    Public Sub HtmlTagsBecomeAozoraNotes()
+        currentFilePath = WriteText("b.html", "<html><body><p>水H<sup>1</sup>と<sup>2</sup>とH<sub>2</sub>O</p><div class=""keigakomi"">枠</div><p>本文</p><span class=""futoji"">太</span>と<span class=""warichu"">（乙）</span></body></html>")
+        tempFilePath = currentFilePath & ".txt"
+        Dim r = 0
+        UI.Run(Sub() UI.Answering(Sub(f) f.Close(), Sub() r = HTMLProcess()))
+        Assert.Equal(1, r)
+        Dim t = File.ReadAllText(tempFilePath, Text.Encoding.GetEncoding(932))
+        Assert.Contains("水H1と2とH2O", t)
+        Assert.Contains("［＃ここで罫囲み終わり］", t)
+        Assert.Contains("［＃割り注］乙［＃割り注終わり］", t)
+    End Sub
+
     <Fact>
     Public Sub IsUnicodeIsFalseForMissingEmptyAndLockedFiles()
         Dim p = WriteText("u.txt", "吾輩は猫である")

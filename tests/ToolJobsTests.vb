@@ -223,6 +223,8 @@ Public Class ToolJobsTests
                        End Using
                    Next
                    Assert.Equal(4, Directory.GetFiles(dir, "pg*").Length)
+                   cForm20.optJPG.PerformClick() : cForm20.optPNG.PerformClick()
+                   Assert.False(cForm20.grpQuality.Enabled)
                    cForm20.Hide()
                End Sub)
     End Sub

@@ -162,6 +162,10 @@ Public Class ViewJobsTests
                                   f3.btnSortHistory.PerformClick()
                                   Assert.Equal(selectedMark & b, CStr(f3.ComboBox1.Items(0)))
                                   f3.ComboBox1.Text = entry(f3, c) : f3.btnDeleteHistory.PerformClick()
+                                  Dim n = historyCounter
+                                  f3.ComboBox1.Text = "" : f3.btnDeleteHistory.PerformClick()
+                                  Assert.Equal(n, historyCounter)
+                                  f3.ComboBox1.Text = "　 " & c : f3.btnOnOffMark2.PerformClick() ' no longer in the history
                                   f3.ComboBox1.Text = entry(f3, a) : f3.btnSelect.PerformClick()
                               End Sub, Sub() fileHistory())
                    Assert.Equal(a, currentFilePath)
