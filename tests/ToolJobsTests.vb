@@ -81,6 +81,12 @@ Public Class ToolJobsTests
                    searchType = 3 : nullLineNumber = 3 : startLine = 0
                    f4.searchForward()
                    Assert.Equal(Index("猫がいる") + 1, startLine)
+                   startLine = -8 ' as a word hit near the top leaves it in mid-page mode
+                   f4.searchForward()
+                   Assert.Equal(Index("猫がいる") + 1, startLine)
+                   startLine = -8
+                   f4.searchBackward()
+                   Assert.Equal(-8, startLine)
                    searchType = 4 : fastMovePage = 2 : startLine = 0
                    f4.searchForward()
                    Assert.Equal(2 * lineSize, startLine)
