@@ -108,6 +108,13 @@ Public Class ViewJobsTests
                    f1.Width -= 100 : UI.Pump()
                    f1.GetType().GetMethod("OnResizeEnd", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f1, {EventArgs.Empty})
                    Assert.True(lineSize < ls) : Assert.True(onPage())
+                   Dim wp = {showWallPaper, wallPaperPath}
+                   showWallPaper = True : wallPaperPath = "/no/such/wall.png" ' a wallpaper file since removed
+                   wWritePage(startLine) : UI.Pump()
+                   showWallPaper = wp(0) : wallPaperPath = wp(1)
+                   Assert.True(DraroDor.My.MyProject.Forms.Form17.Visible)
+                   Assert.Contains("wall.png", DraroDor.My.MyProject.Forms.Form17.Label1.Text)
+                   DraroDor.My.MyProject.Forms.Form17.Close()
                    mainFontSize = fs : leftMarginPercentage = lm : leftMargin = lm * fs / 100 : mainFontName = fn : mainFontColor_R = cr
                End Sub)
     End Sub
