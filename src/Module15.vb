@@ -108,7 +108,7 @@ Module Module15_行分割前処理
                     If buff = StrDup(Len(buff), wChar) Then
                         '同じ文字だけならば折り返し禁則文字を無視する（行長さを優先)
                         If fHanOrZen(wString) = 1 Then
-                            'ZEN
+                            'HAN
                             buff = StrDup(lineLength * 2, wChar)
                         Else
                             buff = StrDup(lineLength, wChar)
