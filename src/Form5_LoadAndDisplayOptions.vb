@@ -946,13 +946,13 @@ Partial Public Class Form5
 
     End Sub
 
-    Private Shared Function loadUnlockedImage(ByVal imagePath As String) As System.Drawing.Image
+    Friend Shared Function loadUnlockedImage(ByVal imagePath As String) As System.Drawing.Image
         Using img As System.Drawing.Image = System.Drawing.Image.FromFile(imagePath)
             Return New System.Drawing.Bitmap(img)
         End Using
     End Function
 
-    Private Shared Sub setPanelImage(ByVal pnl As System.Windows.Forms.Control, ByVal img As System.Drawing.Image)
+    Friend Shared Sub setPanelImage(ByVal pnl As System.Windows.Forms.Control, ByVal img As System.Drawing.Image)
         Dim oldImage As System.Drawing.Image = pnl.BackgroundImage
         pnl.BackgroundImage = img
         If oldImage IsNot Nothing AndAlso oldImage IsNot img Then oldImage.Dispose()

@@ -481,9 +481,7 @@ Module Module20_諸機能実行
             ' shows the file name.
             Try
                 cForm5.pnlWallPaperPicture.Visible = True
-                Dim oldWallPaper As System.Drawing.Image = cForm5.pnlWallPaperPicture.BackgroundImage
-                cForm5.pnlWallPaperPicture.BackgroundImage = System.Drawing.Image.FromFile(wallPaperPath)
-                If oldWallPaper IsNot Nothing Then oldWallPaper.Dispose()
+                Form5.setPanelImage(cForm5.pnlWallPaperPicture, Form5.loadUnlockedImage(wallPaperPath))
             Catch
                 cForm5.pnlWallPaperPicture.Visible = False
             End Try
@@ -503,9 +501,7 @@ Module Module20_諸機能実行
             cForm5.lblOuterWallPaper.Text = "[" & System.IO.Path.GetFileName(outerWallPaperPath) & "]"
             Try
                 cForm5.pnlOuterWallPaperPicture.Visible = True
-                Dim oldOuterWallPaper As System.Drawing.Image = cForm5.pnlOuterWallPaperPicture.BackgroundImage
-                cForm5.pnlOuterWallPaperPicture.BackgroundImage = System.Drawing.Image.FromFile(outerWallPaperPath)
-                If oldOuterWallPaper IsNot Nothing Then oldOuterWallPaper.Dispose()
+                Form5.setPanelImage(cForm5.pnlOuterWallPaperPicture, Form5.loadUnlockedImage(outerWallPaperPath))
             Catch
                 cForm5.pnlOuterWallPaperPicture.Visible = False
             End Try
