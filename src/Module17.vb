@@ -32,13 +32,9 @@ Module Module17
                 If wallPaperPath = "" Then
                     Form17.Label1.Text = "背景壁紙ファイルが未設定です" & "　"
                     previousErrorMessage = Form17.Label1.Text
-                    ' Centres the notice over Form1. With Left 100, Width 800 and notice width
-                    ' 300, the notice's left edge is 350.
-                    Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
                 Else
                     Form17.Label1.Text = "背景壁紙ファイル (" & Path.GetFileName(wallPaperPath) & ") が見つかりません" & "　"
                     previousErrorMessage = Form17.Label1.Text
-                    Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
                 End If
                 wallPaperNotice = True
             End If
@@ -77,13 +73,10 @@ Module Module17
                     If outerWallPaperPath = "" Then
                         Form17.Label1.Text = "域外壁紙ファイルが未設定です" & "　"
                         previousErrorMessage = Form17.Label1.Text
-                        Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
                     Else
                         Form17.Label1.Text = "域外壁紙ファイル (" & Path.GetFileName(outerWallPaperPath) & ") が見つかりません" & "　"
                         previousErrorMessage = Form17.Label1.Text
-                        Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
                     End If
-                    Form17.Show()
                     wallPaperNotice = True
                 End If
             End If
@@ -133,7 +126,8 @@ Module Module17
                 Form1.PictureBox9.Width = screenSizeX - Form1.PictureBox1.Right
             End If
         End If
-        ' WritePage closes Form17, so a wallpaper notice is shown once the pages are drawn.
+        ' WritePage closes Form17, so a wallpaper notice is shown once the pages are drawn. It is
+        ' centred over Form1: with Left 100, Width 800 and notice width 300, its left edge is 350.
         If wallPaperNotice Then
             Form17.Label1.Text = previousErrorMessage
             Form17.DesktopLocation = New Point(CInt(Form1.Left + Form1.Width / 2 - Form17.Width / 2), CInt(Form1.Top + Form1.Height / 2 - Form17.Height / 2))
