@@ -365,12 +365,12 @@ Partial Public Class Form5
     End Sub
     ''' <summary>
     ''' Turns the shift code x into autoRubyShiftX. For example, x = -3 gives -1.5 and x = -7 gives
-    ''' -3.2. Any other code leaves autoRubyShiftX as it was, including the -9 passed for
-    ''' fontNames27 and any positive value.
+    ''' -3.2. Any other code, such as the -9 passed for fontNames27, gives 0, so no earlier ruby
+    ''' font's shift stays.
     ''' </summary>
     Public Sub rubyFontAutoAdjust(ByVal thisFont As String, ByVal c As Boolean, ByVal d As Boolean, ByVal a As Integer, ByVal b As Integer, ByVal x As Integer, ByVal y As Integer)
 
-        If x = 0 Then autoRubyShiftX = 0
+        autoRubyShiftX = 0
         If x = -1 Then autoRubyShiftX = -0.1
         If x = -2 Then autoRubyShiftX = -0.8
         If x = -3 Then autoRubyShiftX = -1.5

@@ -95,6 +95,9 @@ Public Class ViewJobsTests
                    Dim font = cForm5.cmbMainFontName.Items.Cast(Of String)().First(Function(n) Mid(n, 3) <> mainFontName)
                    WhileModal(Sub(d) Accept(d), Sub() cForm5.cmbMainFontName.Text = font)
                    Assert.Equal(Mid(font, 3), mainFontName)
+                   autoRubyShiftX = -3.2D ' an earlier ruby font's shift, then a ruby font of list 27
+                   cForm5.checkAutoFontAdjustForRuby(Split(fontNames27, "*")(1))
+                   Assert.Equal(0D, autoRubyShiftX)
                    cForm5.btnEnd.PerformClick()
                    Assert.False(cForm5.Visible)
                    Dim onPage = Function() line(startLine).orgLineNum <= here AndAlso here <= line(Math.Min(lastLine, startLine + lineSize - 1)).orgLineNum
