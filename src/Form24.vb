@@ -202,9 +202,10 @@ Public Class Form24
             btnDownload.BackColor = SystemColors.Control
 
             ' The card URL is located in the catalogue, and the search continues from the first
-            ' comma after it, so only the fields that follow are scanned.
+            ' comma after it, so only the fields that follow are scanned. A card the catalogue
+            ' doesn't hold leaves kensakuFrom at 0, and no file is offered.
             kensakuFrom = InStr(aozoraList, OpenPageUrl)
-            kensakuFrom = InStr(kensakuFrom, aozoraList, ",")
+            If kensakuFrom > 0 Then kensakuFrom = InStr(kensakuFrom, aozoraList, ",")
 
             downloadFile = ""
 
