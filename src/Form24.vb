@@ -498,8 +498,14 @@ Public Class Form24
         Dim wc As New WebClient
 
         wc.Headers.Add("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; WOW64; Trident/5.0; YTB730)")
-        wc.DownloadFile(OpenPageUrl, downloadPagePath)
-        wc.Dispose()
+        Try
+            wc.DownloadFile(OpenPageUrl, downloadPagePath)
+        Catch
+            MessageBox.Show("ファイルを読み込めませんでした　", "DraroDor", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        Finally
+            wc.Dispose()
+        End Try
 
         Dim sr As New StreamReader(downloadPagePath, Encoding.GetEncoding("utf-8"))
         Dim line As String

@@ -89,6 +89,10 @@ Public Class ArchiveUrlTests
                    Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9")
                    Try
                        Assert.Equal(1, UI.Answering(Nothing, Sub() aozorabunkoIndex()))
+                       ' 名前を付けて保存 on a card page shown before the line dropped: a notice, not a crash
+                       cForm24.btnSave.Enabled = True : OpenPageUrl = "http://localhost:9/cards/card1.html"
+                       cForm24.GetType().GetField("downloadPagePath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(cForm24, IO.Path.GetTempFileName())
+                       Assert.Equal(1, UI.Answering(Nothing, Sub() cForm24.btnSave.PerformClick()))
                    Finally
                        Net.WebRequest.DefaultWebProxy = proxy
                    End Try
